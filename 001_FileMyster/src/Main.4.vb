@@ -1,0 +1,335 @@
+Imports System.IO
+Imports System.Threading
+
+
+Partial Public Class Main
+    Inherits Form
+
+    Private Declare Auto Function CopyFileEx Lib "kernel32.dll" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal lpProgressRoutine As CopyProgressRoutine, ByVal lpData As Integer, ByRef pbCancel As Long, ByVal dwCopyFlags As Integer) As Integer
+    Public Sub copyDirectory(ByVal parent As String, ByVal rowNum As Integer)
+        Dim dirinfo As New System.IO.DirectoryInfo(dir1)
+        ' Both backup folder names are the column value, the source folder's name and a
+        ' ddMMyyyy-HHmmss stamp in brackets. They are rebuilt on every call, including each
+        ' recursive one, so a run spanning several seconds can spread its backups over several
+        ' stamped folders.
+        backDelParentDir = DataGridView1.Item(8, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
+        backOverParentDir = DataGridView1.Item(9, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
+        Dim CpyPrgRtnMe As New CopyProgressRoutine(AddressOf CopyProgress)
+        Try
+            Dim dirs As String()
+            dirs = Directory.GetFileSystemEntries(parent)
+            Dim filenames As System.IO.FileInfo
+            Dim relative As String
+            For Each i As String In dirs
+
+                filenames = New System.IO.FileInfo(i)
+                relative = i
+                ' Every occurrence of dir1 is removed from the entry path, leaving a path such as
+                ' \a\b.txt that is appended to dir1 or dir2.
+                relative = relative.Replace(dir1, "")
+                If IO.Directory.Exists(i) Then
+                    ' In Full Mirror with the destination folder missing, the walk goes in without
+                    ' creating it. Otherwise CreateDirectory, which does nothing for an existing
+                    ' folder, makes sure it exists first.
+                    If DataGridView1.Item(4, rowNum).Value = "Full Mirror" And Not IO.Directory.Exists(dir2 & relative) Then
+                        copyDirectory(i, rowNum)
+                    Else
+                        IO.Directory.CreateDirectory(dir2 & relative)
+                        copyDirectory(i, rowNum)
+                    End If
+                Else
+                    If IO.File.Exists(dir2 & relative) Then
+                        Dim secondsDiff As TimeSpan = IO.File.GetLastWriteTime(dir1 & relative) - IO.File.GetLastWriteTime(dir2 & relative)
+                        ' Only a source that is at least one whole second newer gets copied. A
+                        ' file 0.8 s newer floors to 0 and is skipped, while 1.2 s gives 1 and is
+                        ' copied. A newer destination gives a negative value and is left alone.
+                        If Math.Floor(secondsDiff.TotalSeconds) > 0 Then
+                            ' And binds tighter than Or, so a file passes in three cases: the list
+                            ' starts with "!" and lacks its extension, the list has no "!" and
+                            ' holds it, or the list is ".*". Each entry is matched as the
+                            ' extension without its dot plus ";". For example, "!tmp;log;" skips
+                            ' .tmp and .log files, and "jpg;png;" copies only those two types.
+                            If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                                fileName = relative
+                                If DataGridView1.Item(9, rowNum).Value <> String.Empty Then
+                                    ' The subfolder is the file's full path with dir1 and the file
+                                    ' name removed. For example, dir1 C:\Src and C:\Src\a\b.txt
+                                    ' give \a\, which is recreated under the backup folder.
+                                    If Not Directory.Exists(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                        Directory.CreateDirectory(backOverParentDir)
+                                        Directory.CreateDirectory(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                    End If
+                                    backUpOverwrittenFiles.Add(i)
+
+                                    ' The old destination file is moved out before CopyFileEx
+                                    ' runs, so the overwritten version survives in the backup
+                                    ' folder under its relative path.
+                                    File.Move(dir2 & relative, backOverParentDir & "\" & relative)
+
+
+                                End If
+                                Try
+                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
+                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
+                                    syncCount += 1
+                                    syncedSize += filenames.Length
+                                Catch ex As Exception
+                                    ' If the copy throws, any partly written destination is
+                                    ' deleted, so the file counts as missing on the next pass.
+                                    IO.File.Delete(dir2 & relative)
+                                End Try
+                            End If
+                        End If
+                    Else
+                        If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                            fileName = relative
+                            ' In Full Mirror a matching source file with no copy under dir2 is not
+                            ' copied. Instead it is taken out of the source: moved under the
+                            ' deleted-files backup folder when column 8 is set, otherwise deleted.
+                            If DataGridView1.Item(4, rowNum).Value = "Full Mirror" Then
+                                backUpDeletedFiles.Add(i)
+                                If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
+                                    If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                        Directory.CreateDirectory(backDelParentDir)
+                                        Directory.CreateDirectory(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                    End If
+
+                                    File.Move(i, backDelParentDir & "\" & relative)
+
+                                Else
+                                    IO.File.Delete(i)
+                                End If
+                            Else
+                                Try
+                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
+                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
+                                    syncCount += 1
+                                    syncedSize += filenames.Length
+                                Catch ex As Exception
+                                    IO.File.Delete(dir2 & relative)
+                                End Try
+                            End If
+                        End If
+                    End If
+                    ' While the size thread still runs, the total is not known yet, so the label
+                    ' shows "of Unknown".
+                    If sizeThread.IsAlive = True Then
+                        changeCopiedLabel(bitRepresentation(syncedSize) + " of Unknown")
+                    Else
+                        changeCopiedLabel(bitRepresentation(syncedSize) + " of " + bitRepresentation(srcSize))
+                    End If
+                End If
+                ' The dots grow by one per entry and restart at one after passing 20, showing the
+                ' walk is still moving.
+                changefileNameLabel("Looking into files/folders" & dots)
+                dots += "."
+                If (dots.Length > 20) Then dots = "."
+                ' Once sizing has finished, the walk stops early when this row's total in
+                ' sizeArray is zero or every source byte has been copied, and both roots still
+                ' exist. Exit Sub also skips the delEmpty call at the end of this method.
+                If sizeThread.IsAlive = False AndAlso (Double.Parse(sizeArray.Item(rowNum)) = 0 Or srcSize = syncedSize) And (Directory.Exists(dir1) And Directory.Exists(dir2)) Then Exit Sub
+            Next
+        Catch ex As UnauthorizedAccessException
+            ' Only the last denied folder is kept, with a trailing comma, and the remaining
+            ' entries of this folder are skipped.
+            accessDenied = parent & ","
+        End Try
+        ' Unless the filter is ".*", empty folders under dir2 are pruned after every call, nested
+        ' ones included.
+        If DataGridView1.Item(3, rowNum).Value <> ".*" Then delEmpty(dir2, rowNum)
+    End Sub
+    ''' <summary>
+    ''' Applies the same per-entry rules as copyDirectory, but over a given list of paths, without
+    ''' the early stop and without pruning empty folders.
+    ''' </summary>
+    Public Sub copyIntialDstFiles(ByVal files As String(), ByVal rowNum As Integer)
+        Dim dirinfo As New System.IO.DirectoryInfo(dir1)
+        backDelParentDir = DataGridView1.Item(8, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
+        backOverParentDir = DataGridView1.Item(9, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
+        Dim CpyPrgRtnMe As New CopyProgressRoutine(AddressOf CopyProgress)
+        Try
+
+
+            Dim filenames As System.IO.FileInfo
+            Dim relative As String
+            For Each i As String In files
+                filenames = New System.IO.FileInfo(i)
+                relative = i
+                relative = relative.Replace(dir1, "")
+                If IO.Directory.Exists(i) Then
+                    If DataGridView1.Item(4, rowNum).Value = "Full Mirror" And Not IO.Directory.Exists(dir2 & relative) Then
+                        copyDirectory(i, rowNum)
+                    Else
+                        IO.Directory.CreateDirectory(dir2 & relative)
+                        copyDirectory(i, rowNum)
+                    End If
+                Else
+                    If IO.File.Exists(dir2 & relative) Then
+                        Dim secondsDiff As TimeSpan = IO.File.GetLastWriteTime(dir1 & relative) - IO.File.GetLastWriteTime(dir2 & relative)
+                        If Math.Floor(secondsDiff.TotalSeconds) > 0 Then
+                            If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                                fileName = relative
+                                If DataGridView1.Item(9, rowNum).Value <> String.Empty Then
+                                    If Not Directory.Exists(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                        Directory.CreateDirectory(backOverParentDir)
+                                        Directory.CreateDirectory(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                    End If
+                                    backUpOverwrittenFiles.Add(i)
+                                    File.Move(dir2 & relative, backOverParentDir & "\" & relative)
+                                End If
+                                Try
+                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
+                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
+                                    syncCount += 1
+                                    syncedSize += filenames.Length
+                                Catch ex As Exception
+                                    IO.File.Delete(dir2 & relative)
+                                End Try
+                            End If
+                        End If
+                    Else
+                        If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                            fileName = relative
+                            If DataGridView1.Item(4, rowNum).Value = "Full Mirror" Then
+                                backUpDeletedFiles.Add(i)
+                                If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
+                                    If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                        Directory.CreateDirectory(backDelParentDir)
+                                        Directory.CreateDirectory(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                    End If
+                                    File.Move(i, backDelParentDir & "\" & relative)
+                                Else
+                                    IO.File.Delete(i)
+                                End If
+                            Else
+                                Try
+                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
+                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
+                                    syncCount += 1
+                                    syncedSize += filenames.Length
+                                Catch ex As Exception
+                                    IO.File.Delete(dir2 & relative)
+                                End Try
+                            End If
+                        End If
+                    End If
+                    If sizeThread.IsAlive = True Then
+                        changeCopiedLabel(bitRepresentation(syncedSize) + " of Unknown")
+                    Else
+                        changeCopiedLabel(bitRepresentation(syncedSize) + " of " + bitRepresentation(srcSize))
+                    End If
+                End If
+            Next
+        Catch ex As UnauthorizedAccessException
+            ' Only reached after an entry threw, so files(0) exists. The text before its last
+            ' backslash names its folder, e.g. C:\Src\a\x.txt gives C:\Src\a.
+            accessDenied = files(0).Remove(files(0).LastIndexOf("\", files(0).Length)) + ","
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Walks dir2 and removes every file or folder with no counterpart under dir1. A missing folder
+    ''' is moved or deleted whole, and a matching one is searched in turn. Backups here are named
+    ''' after dir2, not dir1.
+    ''' </summary>
+    Public Sub deleteMirror(ByVal parent As String, ByVal rowNum As Integer)
+        Try
+            Dim folder As System.IO.DirectoryInfo
+            folder = New System.IO.DirectoryInfo(dir2)
+            backDelParentDir = DataGridView1.Item(8, rowNum).Value & "\" & folder.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
+            Dim dirs As String() = Directory.GetFileSystemEntries(parent)
+            Dim filenames As System.IO.FileInfo
+            Dim relative As String
+            For Each i As String In dirs
+                filenames = New System.IO.FileInfo(i)
+                relative = i
+                relative = relative.Replace(dir2, "")
+                If IO.Directory.Exists(i) Then
+                    If Not IO.Directory.Exists(dir1 & i.Replace(dir2, "")) Then
+                        If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
+                            If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                Directory.CreateDirectory(backDelParentDir)
+                            End If
+                            ' The whole folder tree moves into the backup folder in one step,
+                            ' keeping its path relative to dir2.
+                            Directory.Move(i, backDelParentDir & "\" & relative)
+                        Else
+                            System.IO.Directory.Delete(i, True)
+                        End If
+                        log += "<tr><td width=30px>" + deletedCount.ToString + "<td width=640px>" + i.Replace(dir2, "")
+                        deletedCount += 1
+                    Else
+                        deleteMirror(i, rowNum)
+                    End If
+                Else
+                    If Not IO.File.Exists(dir1 & relative) Then
+                        If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
+                            If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir2, "").Replace(filenames.Name, "")) Then
+                                Directory.CreateDirectory(backDelParentDir)
+                                Directory.CreateDirectory(backDelParentDir & "\" & filenames.FullName.Replace(dir2, "").Replace(filenames.Name, ""))
+                            End If
+                            File.Move(i, backDelParentDir & "\" & relative)
+                        Else
+                            IO.File.Delete(i)
+                        End If
+                        log += "<tr><td width=30px>" + deletedCount.ToString + "<td width=640px>" + i.Replace(dir2, "")
+                        deletedCount += 1
+                    End If
+                End If
+                changefileNameLabel("Cleaning up non-mirrored files/folders" & dots)
+                dots += "."
+                If (dots.Length > 20) Then dots = "."
+            Next
+        Catch ex As UnauthorizedAccessException
+            accessDenied = parent & ","
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Removes subfolders of parent, never parent itself or any file, in two cases: they are empty
+    ''' and the filter is not ".*", or Full Mirror is set and the matching folder is missing under
+    ''' dir1 or dir2. Removal is recursive, and the folder is only recorded in backUpDeletedFiles,
+    ''' not backed up.
+    ''' </summary>
+    Public Sub delEmpty(ByVal parent As String, ByVal rowNum As Integer)
+        Dim singleVal As String
+        Dim x As String() = Directory.GetFileSystemEntries(parent)
+        For Each singleVal In x
+
+            If IO.Directory.Exists(singleVal) Then
+                If (IO.Directory.GetFileSystemEntries(singleVal).Length = 0 And DataGridView1.Item(3, rowNum).Value <> ".*") Or (DataGridView1.Item(4, rowNum).Value = "Full Mirror" And (Not IO.Directory.Exists(dir1 & singleVal.Replace(parent, "")) Or Not IO.Directory.Exists(dir2 & singleVal.Replace(parent, "")))) Then
+                    backUpDeletedFiles.Add(singleVal)
+                    System.IO.Directory.Delete(singleVal, True)
+                Else
+                    delEmpty(singleVal, rowNum)
+                End If
+            End If
+
+        Next singleVal
+
+    End Sub
+
+    ''' <summary>
+    ''' Removes a tree that holds no files, parent included. Empty subfolders go first, deeper ones
+    ''' through recursion, and each call ends by deleting its own parent.
+    ''' </summary>
+    Public Sub delEmpty(ByVal parent As String)
+        Dim singleVal As String
+        Dim x As String() = Directory.GetFileSystemEntries(parent)
+        For Each singleVal In x
+
+            If IO.Directory.Exists(singleVal) Then
+                If IO.Directory.GetFileSystemEntries(singleVal).Length = 0 Then
+                    IO.Directory.Delete(singleVal)
+                Else
+                    delEmpty(singleVal)
+                End If
+            End If
+
+
+        Next singleVal
+        ' Runs after the child folders are gone. Directory.Delete without the recursive flag
+        ' throws an IOException if anything is left in parent.
+        IO.Directory.Delete(parent)
+    End Sub
+
+
+End Class
