@@ -20,10 +20,9 @@ Module Module1
     Dim dir1, dir2, log As String
     Private Declare Auto Function CopyFileEx Lib "kernel32.dll" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal lpProgressRoutine As CopyProgressRoutine, ByVal lpData As Integer, ByRef pbCancel As Long, ByVal dwCopyFlags As Integer) As Integer
     ''' <summary>
-    ''' Shared data folder that also holds log.html. readXmlFile builds the same folder for
-    ''' fmconfig.xml.
+    ''' Shared data folder of the FileMyster window, holding log.html and fmconfig.xml.
     ''' </summary>
-    Dim path As String = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\filemyster"
+    Friend path As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\FileMyster"
     ''' <summary>
     ''' Filled by the copy passes and delEmpty, then drained into the log tables by sync and syncall
     ''' after each pass.
@@ -127,7 +126,7 @@ Module Module1
         backupDelArray.Clear()
         backupOverArray.Clear()
 
-        Dim xmlReader1 As XmlTextReader = New XmlTextReader(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\filemyster\fmconfig.xml")
+        Dim xmlReader1 As XmlTextReader = New XmlTextReader(path & "\fmconfig.xml")
         ' No resolver is set, so no external DTD or entity is fetched while reading the
         ' configuration.
         xmlReader1.XmlResolver = Nothing
@@ -416,7 +415,7 @@ Module Module1
                         ' pass then only sees entries that were in the destination beforehand, and
                         ' does not copy back what the forward pass just put there.
                         If (directionArray(parsedSlot - 1) = "Two Way" Or directionArray(parsedSlot - 1) = "Full Mirror") And Directory.Exists(dstArray(parsedSlot - 1)) Then
-                            dirFiles = Directory.GetFileSystemEntries(dstArray(parsedSlot - 1))
+                            dirFiles = Directory.GetFileSystemEntries(dstArray(parsedSlot - 1) & "\")
                         End If
 
                         Console.Write("Syncing Slot " & parsedSlot.ToString & "... ")
@@ -573,7 +572,7 @@ Module Module1
 
                         ' Taken before the forward pass for the same reason as in sync.
                         If (directionArray(i) = "Two Way" Or directionArray(i) = "Full Mirror") And Directory.Exists(dstArray(i)) Then
-                            dirFiles = Directory.GetFileSystemEntries(dstArray(i))
+                            dirFiles = Directory.GetFileSystemEntries(dstArray(i) & "\")
                         End If
 
                         Console.Write("Syncing Slot " & (i + 1).ToString & "... ")
@@ -718,7 +717,7 @@ Module Module1
             dir2 = srcArray(slotNum) & "\"
         End If
 
-        ''Operations to update the log file, this opens the log.html file from C:\ProgramData\filemyster\'
+        ''Operations to update the log file, this opens the log.html file in path'
         Dim logText As String
 
         Try

@@ -1,0 +1,80 @@
+Imports System.IO
+Imports FileMysterConsole
+Imports Xunit
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Public Class ConsoleTests
+    Implements IDisposable
+
+    Private ReadOnly folder As String = Fixture.NewFolder()
+
+    Public Sub New()
+        Module1.path = folder
+        Fixture.WriteSettings(folder, {New Fixture.Slot(folder & "/src", folder & "/dst"), New Fixture.Slot(folder & "/src", folder & "/dst2", "txt;", "Two Way")})
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(folder, True)
+    End Sub
+
+    ' Runs the console as a user does: the first command from the command line, the rest typed.
+    Private Shared Function Run(first As String, Optional typed As String = "") As String
+        Dim output As New StringWriter
+        Console.SetIn(New StringReader(typed & "exit" & vbLf))
+        Console.SetOut(output)
+        Module1.Main({first})
+        Console.SetOut(New StreamWriter(Console.OpenStandardOutput()) With {.AutoFlush = True})
+        Return output.ToString
+    End Function
+
+    <Fact>
+    Public Sub ViewShowsAllOrChosenSlotsAndUsage()
+        Dim all = Run("view -a")
+        Assert.Contains("Slot 1: " & folder & "/src, " & folder & "/dst, .*, One Way, -, Off", all)
+        Assert.Contains("Slot 2: " & folder & "/src, " & folder & "/dst2, txt;, Two Way", all)
+        Dim chosen = Run("view -2,1,7")
+        Assert.True(chosen.IndexOf("Slot 2:") < chosen.IndexOf("Slot 1:"))
+        Assert.Contains("Slot 7 doesn't exist", chosen)
+        Assert.Contains("Usage: view -s", Run("view -x"))
+    End Sub
+
+    <Fact>
+    Public Sub SyncCopiesTheSlotsAndLogsThem()
+        Dim output = Run("sync -a", "sync -2" & vbLf)
+        Assert.Contains("Syncing Slot 1... Completed", output)
+        Assert.Contains("Syncing Slot 2... Completed", output)
+        Assert.Equal("alpha", File.ReadAllText(folder & "/dst/a.txt"))
+        Assert.True(File.Exists(folder & "/dst/sub/b.doc"))
+        ' slot 2 takes only .txt files, both ways
+        Assert.True(File.Exists(folder & "/dst2/a.txt"))
+        Assert.False(File.Exists(folder & "/dst2/sub/b.doc"))
+        Assert.True(File.Exists(folder & "/src/back.txt"))
+        Dim log = File.ReadAllText(folder & "/log.html")
+        Assert.Contains("<b>Source: </b>" & folder & "/src\", log)
+        Assert.Contains("2 Files Synced", log)
+        Assert.Contains("No Files Were Synced", log)
+        Assert.Contains("usage: sync -s", Run("sync -ab"))
+    End Sub
+
+    <Fact>
+    Public Sub LogIsClearedOnlyOnYes()
+        Run("sync -1")
+        Assert.Contains("Log clear cancelled", Run("log -c", "no" & vbLf))
+        Assert.Contains("Files Synced", File.ReadAllText(folder & "/log.html"))
+        Assert.Contains("wrong answer", Run("log -c", "maybe" & vbLf))
+        Assert.Contains("Log cleared", Run("log -c", "YES" & vbLf))
+        Assert.Equal(Fixture.EmptyLog, File.ReadAllText(folder & "/log.html"))
+        Assert.Contains("Log is empty", Run("log -v"))
+        Assert.Contains("Usage: log -[v][c]", Run("log"))
+    End Sub
+
+    <Fact>
+    Public Sub HelpExitAndUnknownCommands()
+        Dim output = Run("HELP", "frobnicate" & vbLf)
+        Assert.StartsWith("help" & Environment.NewLine, output)
+        Assert.Contains("SYNC" & vbTab & vbTab & "Synchronize selected slots currently in FileMyster", output)
+        Assert.Contains("command doesn't exist", output)
+        Assert.EndsWith("FileMyster Console>" & Environment.NewLine & Environment.NewLine, output)
+    End Sub
+End Class
