@@ -376,16 +376,16 @@ Partial Public Class Main
     End Sub
 
     'to handle cell double click event
-    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellDoubleClick
         changeCellVal(e.RowIndex)
     End Sub
 
     'handles clicking stop button under form
-    Private Sub syncStopBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub syncStopBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles stopToolStripButton.Click, StopSyncToolStripMenuItem.Click
         stopSync()
     End Sub
 
-    Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
+    Private Sub Timer1_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles Timer1.Elapsed
         ' Progress is shown only once the size calculation has finished. Both totals must be
         ' nonzero, which also avoids dividing by zero. For example, 250 synced out of 1000 gives
         ' 25%.

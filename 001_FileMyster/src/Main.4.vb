@@ -5,7 +5,6 @@ Imports System.Threading
 Partial Public Class Main
     Inherits Form
 
-    Private Declare Auto Function CopyFileEx Lib "kernel32.dll" (ByVal lpExistingFileName As String, ByVal lpNewFileName As String, ByVal lpProgressRoutine As CopyProgressRoutine, ByVal lpData As Integer, ByRef pbCancel As Long, ByVal dwCopyFlags As Integer) As Integer
     Public Sub copyDirectory(ByVal parent As String, ByVal rowNum As Integer)
         Dim dirinfo As New System.IO.DirectoryInfo(dir1)
         ' Both backup folder names are the column value, the source folder's name and a

@@ -1,0 +1,315 @@
+Imports System.IO
+Imports System.Threading
+
+Partial Public Class Main
+    Inherits System.Windows.Forms.Form
+
+    'runs the action on the window's thread, waiting for it when called from another thread
+    Private Sub onUi(ByVal action As MethodInvoker)
+        If InvokeRequired Then Invoke(action) Else action()
+    End Sub
+
+    Sub changeStatusLabel(ByVal text As String)
+        onUi(Sub() statusLabel.Text = text)
+    End Sub
+
+    Sub changefileNameLabel(ByVal text As String)
+        onUi(Sub() fileNameLabel.Text = text)
+    End Sub
+
+    Sub changeCopiedLabel(ByVal text As String)
+        onUi(Sub() copiedLabel.Text = text)
+    End Sub
+
+    Sub changeWindowTitle(ByVal text As String)
+        onUi(Sub() Me.Text = text)
+    End Sub
+
+    Sub changeNotifyIconText(ByVal text As String)
+        onUi(Sub() NotifyIcon1.Text = text)
+    End Sub
+
+    'status images of column 10
+    Sub loadingImage(ByVal i As Integer)
+        onUi(Sub() DataGridView1(10, i).Value = My.Resources.syncing)
+    End Sub
+
+    Sub completedImage(ByVal i As Integer)
+        onUi(Sub() DataGridView1(10, i).Value = My.Resources.tick)
+    End Sub
+
+    Sub errorImage(ByVal i As Integer)
+        onUi(Sub() DataGridView1(10, i).Value = My.Resources.Fail)
+    End Sub
+
+    Sub hideImage(ByVal i As Integer)
+        onUi(Sub() DataGridView1(10, i).Value = My.Resources.empty)
+    End Sub
+
+    'the following undo what starting a sync did
+    Sub progressHide()
+        onUi(Sub()
+                 totalProgress.Visible = False
+                 fileNameLabel.Visible = False
+                 copiedLabel.Visible = False
+             End Sub)
+    End Sub
+
+    Sub toolStripEnable()
+        onUi(Sub() enableToolStrip(True))
+    End Sub
+
+    Sub resetMenuItems()
+        onUi(Sub() enableSlotMenuItems(True))
+    End Sub
+
+    Sub dataGridEnable()
+        onUi(Sub() DataGridView1.Enabled = True)
+    End Sub
+
+    'menu state during a sync: slot changing items and Sync off, Stop Sync on
+    Sub setMenuItems()
+        enableSlotMenuItems(False)
+    End Sub
+
+    Private Sub enableSlotMenuItems(ByVal enabled As Boolean)
+        For Each item As ToolStripItem In New ToolStripItem() {NewItemToolStripMenuItem, RemoveItemToolStripMenuItem, ImportSlotsToolStripMenuItem, SyncToolStripMenuItem, EditSlotRightClickMenuItem, addRightClickItem, removeRightClickItem}
+            item.Enabled = enabled
+        Next
+        StopSyncToolStripMenuItem.Enabled = Not enabled
+    End Sub
+
+    Private Sub enableToolStrip(ByVal enabled As Boolean)
+        For Each item As ToolStripItem In New ToolStripItem() {addToolStripButton, RemoveToolStripButton, syncToolStripButton, clearToolStripButton}
+            item.Enabled = enabled
+        Next
+        stopToolStripButton.Visible = Not enabled
+    End Sub
+
+    '"1" shows the update button while checking, "0" hides it
+    Sub showUpdateBtn(ByVal flag As String)
+        onUi(Sub() updateBtn.Visible = (flag = "1"))
+    End Sub
+
+    Sub showAvailableUpdate(ByVal text As String)
+        onUi(Sub()
+                 updateBtn.Text = text
+                 updateBtn.ToolTipText = text
+                 updateBtn.Visible = True
+             End Sub)
+    End Sub
+
+    'first non-digit character: the separator encryptPassword writes after each number
+    Private Function getNextCharIndex(ByVal text As String) As String
+        For Each character As Char In text
+            If Not Char.IsDigit(character) Then Return character
+        Next
+        Return ""
+    End Function
+
+    'size thread: bytes under the source folder of every selected row
+    Private Sub calcSize()
+        srcSize = 0
+        sizeArray.Clear()
+        For j As Integer = 0 To DataGridView1.RowCount - 1
+            Dim size As Double = 0
+            If DataGridView1.Rows(j).Selected AndAlso Directory.Exists(DataGridView1(1, j).Value) Then
+                For Each file As FileInfo In New DirectoryInfo(DataGridView1(1, j).Value).GetFiles("*", SearchOption.AllDirectories)
+                    size += file.Length
+                Next
+            End If
+            sizeArray.Add(size.ToString)
+            srcSize += size
+        Next
+    End Sub
+
+    Private Sub startSync(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles syncToolStripButton.Click, SyncToolStripMenuItem.Click
+        setMenuItems()
+        enableToolStrip(False)
+        DataGridView1.Enabled = False
+        totalProgress.Value = 0
+        totalProgress.Visible = True
+        fileNameLabel.Visible = True
+        copiedLabel.Visible = True
+        statusLabel.Text = "Syncing"
+        sizeThread = New Thread(AddressOf calcSize)
+        sizeThread.Start()
+        syThread = New Thread(AddressOf syncThread)
+        syThread.Start()
+    End Sub
+
+    Private Sub stopSync()
+        If sizeThread.IsAlive Then sizeThread.Abort()
+        If syThread.IsAlive Then syThread.Abort()
+        progressHide()
+        toolStripEnable()
+        resetMenuItems()
+        dataGridEnable()
+        Timer1.Enabled = False
+        Me.Text = "FileMyster"
+        NotifyIcon1.Text = "FileMyster"
+        statusLabel.Text = "Sync Stopped"
+    End Sub
+
+    'reads fmconfig.xml, by the element order writeOriginalXML gives, and returns the slot count
+    Private Function readXml() As Integer
+        Try
+            Dim doc As New Xml.XmlDocument()
+            doc.Load(path & "\fmconfig.xml")
+            Dim nodes As Xml.XmlNodeList = doc.DocumentElement.ChildNodes
+            srcReg = nodes(0).InnerText
+            dstReg = nodes(1).InnerText
+            lastsyncInc = nodes(2).InnerText
+            nextsyncInc = nodes(3).InnerText
+            schReg = nodes(5).InnerText
+            typeReg = nodes(6).InnerText
+            dirReg = nodes(7).InnerText
+            winWidth = nodes(8).InnerText.Split(",")(0)
+            winHeight = nodes(8).InnerText.Split(",")(1)
+            xLoc = nodes(11).InnerText.Split(",")(0)
+            yLoc = nodes(11).InnerText.Split(",")(1)
+            trayChecked = nodes(13).InnerText
+            Dim widths() As String = nodes(14).InnerText.Split(",")
+            Dim visible() As String = nodes(15).InnerText.Split(",")
+            backupDelReg = nodes(16).InnerText
+            backupOverReg = nodes(17).InnerText
+            dateFormat = nodes(18).InnerText
+            timeFormat = nodes(19).InnerText
+            updateChecked = nodes(20).InnerText
+            toolbarStyle = nodes(21).InnerText
+            sourceUserReg = nodes(22).InnerText
+            sourcePassReg = nodes(23).InnerText
+            destinationUserReg = nodes(24).InnerText
+            destinationPassReg = nodes(25).InnerText
+            Dim count As Integer = nodes(4).InnerText
+
+            Me.StartPosition = FormStartPosition.Manual
+            Me.SetBounds(xLoc, yLoc, winWidth, winHeight)
+            For i As Integer = 0 To widths.Length - 1
+                DataGridView1.Columns(i).Width = widths(i)
+            Next
+            For i As Integer = 0 To visible.Length - 1
+                DataGridView1.Columns(i).Visible = visible(i)
+                CType(headerRightClick.Items(i), ToolStripMenuItem).Checked = visible(i)
+            Next
+            setToolbarStyle(toolbarStyle)
+            NotifyIcon1.Visible = (trayChecked = 1)
+            Return count
+        Catch ex As Exception
+            xmlError = 1
+            MsgBox("The settings file " & path & "\fmconfig.xml is corrupt and will not be saved (" & ex.Message & ")", MsgBoxStyle.Critical, "FileMyster")
+            Return 0
+        End Try
+    End Function
+
+    'the <n>value| fields of the grid, in writeXml's argument order
+    Private Function slotFields() As String()
+        Dim columns() As Integer = {1, 2, 5, 7, 6, 3, 4, 8, 9, 11, 12, 13, 14}
+        Dim fields(columns.Length - 1) As String
+        For k As Integer = 0 To columns.Length - 1
+            For j As Integer = 0 To DataGridView1.RowCount - 1
+                fields(k) &= "<" & (j + 1) & ">" & DataGridView1(columns(k), j).Value & "|"
+            Next
+        Next
+        Return fields
+    End Function
+
+    'flag 1 (closing) asks: Yes saves all, No saves the layout only, Cancel returns 0
+    Private Function saveChanges(ByVal flag As Integer) As Integer
+        Dim answer As MsgBoxResult = MsgBoxResult.Yes
+        If flag = 1 Then
+            answer = MsgBox("Do you want to save the changes to your slots?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "FileMyster")
+            If answer = MsgBoxResult.Cancel Then Return 0
+        End If
+        Dim bounds As Rectangle = If(WindowState = FormWindowState.Normal, Me.Bounds, RestoreBounds)
+        winWidth = bounds.Width
+        winHeight = bounds.Height
+        xLoc = bounds.X
+        yLoc = bounds.Y
+        Dim f() As String = slotFields()
+        writeXml(If(answer = MsgBoxResult.Yes, 0, 1), f(0), f(1), f(2), f(3), f(4), f(5), f(6), f(7), f(8), f(9), f(10), f(11), f(12))
+        Return 1
+    End Function
+
+    'opens slotDialog in edit mode, filled from the row
+    Private Sub changeCellVal(ByVal rowIndex As Integer)
+        If rowIndex < 0 Then Return
+        Dim cells As DataGridViewCellCollection = DataGridView1.Rows(rowIndex).Cells
+        With slotDialog
+            .mode = 1
+            .row = rowIndex
+            .srcTextBox.Text = cells(1).Value
+            .dstTextBox.Text = cells(2).Value
+            Dim types As String = cells(3).Value
+            If types = ".*" Then
+                .allRadioButton.Checked = True
+            ElseIf types.StartsWith("!") Then
+                .excRadioButton.Checked = True
+                .excFileTypeTextbox.Text = types.Substring(1)
+            Else
+                .incRadioButton.Checked = True
+                .incFileTypeTextbox.Text = types
+            End If
+            For Each direction As RadioButton In New RadioButton() {.oneWayRadioButton, .twoWayRadioButton, .halfMirrorRadioButton, .fullMirrorRadioButton}
+                direction.Checked = (direction.Text = cells(4).Value)
+            Next
+            Dim schedule As String = cells(6).Value
+            .schCheck.Checked = (schedule <> "Off")
+            If schedule.StartsWith("Every ") Then
+                .userDefinedRadioBtn.Checked = True
+                .syncFreqTextBox.Text = schedule.Split(" ")(1)
+                .syncFreqCombo.SelectedItem = schedule.Split(" ")(2)
+            ElseIf schedule <> "Off" Then
+                .scheduleRadioBtn.Checked = True
+                .hourCombo.SelectedItem = schedule.Substring(0, 2)
+                .minCombo.SelectedItem = schedule.Substring(3, 2)
+                .freqCombo.SelectedItem = schedule.Substring(7)
+            End If
+            .deletedChkBox.Checked = (cells(8).Value <> "")
+            .deletedTextBox.Text = cells(8).Value
+            .overwrittenChkBox.Checked = (cells(9).Value <> "")
+            .overwrittenTextBox.Text = cells(9).Value
+            .srcUserAuthRadioBtn.Checked = (cells(11).Value <> "")
+            .srcAuthUsername.Text = cells(11).Value
+            .srcAuthPassword.Text = cells(12).Value
+            .dstUserAuthRadioBtn.Checked = (cells(13).Value <> "")
+            .dstAuthUsername.Text = cells(13).Value
+            .dstAuthPassword.Text = cells(14).Value
+            .ShowDialog(Me)
+        End With
+    End Sub
+
+    Private Sub addSlot(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addToolStripButton.Click, NewItemToolStripMenuItem.Click, addRightClickItem.Click
+        slotDialog.mode = 0
+        slotDialog.ShowDialog(Me)
+    End Sub
+
+    Private Sub editSlot(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditSlotRightClickMenuItem.Click
+        If DataGridView1.CurrentRow IsNot Nothing Then changeCellVal(DataGridView1.CurrentRow.Index)
+    End Sub
+
+    Private Sub removeSlots(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveToolStripButton.Click, RemoveItemToolStripMenuItem.Click, removeRightClickItem.Click
+        For Each selected As DataGridViewRow In DataGridView1.SelectedRows
+            DataGridView1.Rows.Remove(selected)
+        Next
+        For j As Integer = 0 To DataGridView1.RowCount - 1
+            DataGridView1(0, j).Value = (j + 1).ToString
+        Next
+    End Sub
+
+    Private Sub selectAllSlots(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllToolStripMenuItem.Click, selectAllRightClickItem.Click
+        selectAll()
+    End Sub
+
+    Private Sub deselectAllSlots(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeselectAllToolStripMenuItem.Click, deselectAllRightClickItem.Click
+        deselectAll()
+    End Sub
+
+    Private Sub saveChangesClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveChangesToolStripMenuItem.Click
+        saveChanges(0)
+    End Sub
+
+    Private Sub quit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, QuitFileMysterToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+End Class
