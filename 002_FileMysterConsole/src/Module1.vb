@@ -10,8 +10,8 @@ Module Module1
     ''' Parallel lists: index i in each one describes slot i + 1. All are cleared and refilled
     ''' together by readXmlFile.
     ''' </summary>
-    Dim srcArray, dstArray, lastSyncArray, nextSyncArray, scheduleArray, typeArray, directionArray, backupDelArray, backupOverArray As New ArrayList
-    Dim count As Integer
+    Friend srcArray, dstArray, lastSyncArray, nextSyncArray, scheduleArray, typeArray, directionArray, backupDelArray, backupOverArray As New ArrayList
+    Friend count As Integer
     ''' <summary>
     ''' Row number for the next copied file in the log table. It starts at 1, so the number of
     ''' copied files is always one less.
@@ -28,7 +28,7 @@ Module Module1
     ''' after each pass.
     ''' </summary>
     Dim backUpDeletedFiles, backUpOverwrittenFiles As New ArrayList
-    Dim accessDenied, dateFormat, timeFormat, backDelParentDir, backOverParentDir As String
+    Friend accessDenied, dateFormat, timeFormat, backDelParentDir, backOverParentDir As String
     Dim deletedCount As Integer
 
     Friend Delegate Function CopyProgressRoutine(ByVal totalFileSize As Long, ByVal totalBytesTransferred As Long, ByVal streamSize As Long, ByVal streamBytesTransferred As Long, ByVal dwStreamNumber As Integer, ByVal dwCallbackReason As Integer, ByVal hSourceFile As Integer, ByVal hDestinationFile As Integer, ByVal lpData As Integer) As Integer
