@@ -1,0 +1,62 @@
+Imports System.IO
+Imports System.Windows.Forms
+
+' Drives the FileMyster window as a user does: its default instance, shown, with every message
+' box answered.
+Public Module Window
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As New Queue(Of String)
+    Private WithEvents answerTimer As New Timer With {.Interval = 20}
+
+    Public ReadOnly Property Folder As String
+        Get
+            Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/FileMyster"
+        End Get
+    End Property
+
+    Public Function Open(ParamArray replies() As String) As FileMyster.Main
+        Messages.Clear()
+        Answer(replies)
+        Dim main = FileMyster.My.MyProject.Forms.Main
+        main.Show()
+        Pump()
+        Return main
+    End Function
+
+    ' The next message boxes are answered, in order, with these buttons.
+    Public Sub Answer(ParamArray replies() As String)
+        For Each reply In replies
+            answers.Enqueue(reply)
+        Next
+        answerTimer.Start()
+    End Sub
+
+    Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
+        For Each form As Form In Application.OpenForms
+            If form.GetType.Name = "MessageBoxForm" AndAlso answers.Count > 0 Then
+                Messages.Add(form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
+                Dim reply = answers.Dequeue()
+                For Each button In form.Controls.OfType(Of Button)
+                    If button.Text.Replace("&", "") = reply Then button.PerformClick()
+                Next
+                Return
+            End If
+        Next
+    End Sub
+
+    Public Sub Pump(Optional until As Func(Of Boolean) = Nothing, Optional seconds As Integer = 20)
+        Dim ends = Now.AddSeconds(seconds)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Now < ends AndAlso If(until Is Nothing, Now < ends.AddSeconds(0.3 - seconds), Not until())
+    End Sub
+
+    ' Closes the window, answering the save question, and drops the default instance.
+    Public Sub Close(Optional reply As String = "No")
+        Answer(reply)
+        FileMyster.My.MyProject.Forms.Main.Close()
+        Pump()
+        FileMyster.My.MyProject.Forms.Main = Nothing
+    End Sub
+End Module
