@@ -16,4 +16,4 @@ stubs/registry.sh
 packages=$(dotnet nuget locals global-packages -l | sed 's/^[^ ]* //')
 export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all XDG_CONFIG_HOME="$(mktemp -d)"
 cd bin
-xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" FileMyster.Tests.dll -noshadow
+xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" FileMyster.Tests.dll -noshadow -verbose

@@ -66,7 +66,7 @@ Partial Public Class Main
 
                     Dim files() As String = Nothing
                     If (DataGridView1(4, j).Value = "Two Way" Or DataGridView1(4, j).Value = "Full Mirror") And Directory.Exists(DataGridView1(2, j).Value) Then
-                        files = Directory.GetFileSystemEntries(DataGridView1(2, j).Value)
+                        files = Directory.GetFileSystemEntries(DataGridView1(2, j).Value & "\")
                     End If
                     errored = sync(j, 0, files, 1, 2)    'sync from src folder to dst folder (left to right)
 

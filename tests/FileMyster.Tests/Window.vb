@@ -7,6 +7,7 @@ Public Module Window
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of String)
     Private WithEvents answerTimer As New Timer With {.Interval = 20}
+    Private answered As Form
 
     Public ReadOnly Property Folder As String
         Get
@@ -16,6 +17,7 @@ Public Module Window
 
     Public Function Open(ParamArray replies() As String) As FileMyster.Main
         Messages.Clear()
+        answers.Clear()
         Answer(replies)
         Dim main = FileMyster.My.MyProject.Forms.Main
         main.Show()
@@ -33,7 +35,8 @@ Public Module Window
 
     Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
         For Each form As Form In Application.OpenForms
-            If form.GetType.Name = "MessageBoxForm" AndAlso answers.Count > 0 Then
+            If form.GetType.Name = "MessageBoxForm" AndAlso answers.Count > 0 AndAlso form IsNot answered Then
+                answered = form
                 Messages.Add(form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
                 Dim reply = answers.Dequeue()
                 For Each button In form.Controls.OfType(Of Button)
