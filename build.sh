@@ -12,8 +12,13 @@ if [ -n "$missing" ]; then
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $missing >/dev/null
 fi
 dotnet build tests/FileMyster.Tests -nologo -v q
+dotnet build stubs/UpdateServer -nologo -v q
 stubs/registry.sh
 packages=$(dotnet nuget locals global-packages -l | sed 's/^[^ ]* //')
-export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all XDG_CONFIG_HOME="$(mktemp -d)"
+export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all XDG_CONFIG_HOME="$(mktemp -d)" NET_USE_TABLE="$(mktemp)"
 cd bin
+# the update server stand-in, reached as the http proxy; the tests write its filemysterpad.xml
+mono UpdateServer.exe 8765 "$PWD/filemysterpad.xml" &
+trap 'kill $!' EXIT
+export http_proxy=http://127.0.0.1:8765
 xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" FileMyster.Tests.dll -noshadow -verbose

@@ -312,4 +312,113 @@ Partial Public Class Main
     Private Sub quit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, QuitFileMysterToolStripMenuItem.Click
         Me.Close()
     End Sub
+
+    'opens a page, file or mail with the program the system has for it
+    Private Sub openAddress(ByVal address As String)
+        Try
+            Process.Start(address)
+        Catch ex As Exception
+            MsgBox("Could not open " & address & " (" & ex.Message & ")", MsgBoxStyle.Exclamation, "FileMyster")
+        End Try
+    End Sub
+
+    Private Sub viewLog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewToolStripMenuItem.Click, logToolStripButton.Click
+        openAddress(path & "\log.html")
+    End Sub
+
+    Private Sub exportLog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportToolStripMenuItem.Click, exportToolStripButton.Click
+        With New SaveFileDialog With {.Filter = "Log (*.html)|*.html", .FileName = "log.html"}
+            If .ShowDialog(Me) = DialogResult.OK Then File.Copy(path & "\log.html", .FileName, True)
+        End With
+    End Sub
+
+    Private Sub clearLog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearToolStripMenuItem.Click, clearToolStripButton.Click
+        writeOriginalLog()
+    End Sub
+
+    'fmconfig.xml elements of the slot fields, in slotFields order
+    Private ReadOnly slotElements() As Integer = {0, 1, 2, 3, 5, 6, 7, 16, 17, 22, 23, 24, 25}
+
+    Private Sub exportSlots(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportSlotsToolStripMenuItem.Click
+        With New SaveFileDialog With {.Filter = "Slots (*.xml)|*.xml"}
+            If .ShowDialog(Me) <> DialogResult.OK Then Return
+            Dim doc As New Xml.XmlDocument()
+            doc.Load(path & "\fmconfig.xml")
+            Dim fields() As String = slotFields()
+            For k As Integer = 0 To slotElements.Length - 1
+                doc.DocumentElement.ChildNodes(slotElements(k)).InnerText = fields(k)
+            Next
+            doc.DocumentElement.ChildNodes(4).InnerText = DataGridView1.RowCount
+            doc.Save(.FileName)
+        End With
+    End Sub
+
+    'appends the slots of an exported file, renumbered
+    Private Sub importSlots(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImportSlotsToolStripMenuItem.Click
+        With New OpenFileDialog With {.Filter = "Slots (*.xml)|*.xml"}
+            If .ShowDialog(Me) <> DialogResult.OK Then Return
+            Dim doc As New Xml.XmlDocument()
+            doc.Load(.FileName)
+            Dim nodes As Xml.XmlNodeList = doc.DocumentElement.ChildNodes
+            'grid columns 1 to 14; -1 is the status image
+            Dim elements() As Integer = {0, 1, 6, 7, 2, 5, 3, 16, 17, -1, 22, 23, 24, 25}
+            For slot As Integer = 0 To CInt(nodes(4).InnerText) - 1
+                Dim values As New List(Of Object) From {(DataGridView1.RowCount + 1).ToString}
+                For Each element As Integer In elements
+                    If element < 0 Then
+                        values.Add(My.Resources.empty)
+                    Else
+                        Dim entry As String = nodes(element).InnerText.Split("|")(slot)
+                        values.Add(entry.Substring(entry.IndexOf(">") + 1))
+                    End If
+                Next
+                DataGridView1.Rows.Add(values.ToArray)
+            Next
+        End With
+    End Sub
+
+    Private Sub showPreferences(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PreferencesToolStripMenuItem.Click
+        Using dialog As New Preferences
+            dialog.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub DataGridView1_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles DataGridView1.ColumnHeaderMouseClick
+        If e.Button = MouseButtons.Right Then headerRightClick.Show(Cursor.Position)
+    End Sub
+
+    Private Sub toggleColumn(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IdView.Click, SourceFolderView.Click, DestinationFolderView.Click, FileTypesView.Click, DirectionView.Click, LastSyncView.Click, ScheduleView.Click, nextSyncView.Click, backupDelFolderView.Click, backOverFolderView.Click
+        Dim item As ToolStripMenuItem = sender
+        Dim column As DataGridViewColumn = DataGridView1.Columns(headerRightClick.Items.IndexOf(item))
+        column.Visible = Not column.Visible
+        item.Checked = column.Visible
+    End Sub
+
+    'with the tray icon chosen, minimizing hides the window to the tray
+    Private Sub Main_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        If WindowState = FormWindowState.Minimized AndAlso trayChecked = 1 Then Hide()
+    End Sub
+
+    Private Sub openFromTray(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenFileMysterToolStripMenuItem.Click
+        Show()
+        WindowState = FormWindowState.Normal
+        Activate()
+    End Sub
+
+    Private Sub checkForUpdateClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForUpdateToolStripMenuItem.Click
+        updateThread = New Thread(AddressOf checkForUpdate)
+        updateThread.Start(0)
+    End Sub
+
+    Private Sub openSite(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DocumentationToolStripMenuItem.Click, BateelsBlogToolStripMenuItem.Click, updateBtn.Click
+        openAddress("http://www.tormerix-software.example")
+    End Sub
+
+    Private Sub reportBug(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ReportBugToolStripMenuItem.Click
+        openAddress("mailto:support@tormerix-software.example")
+    End Sub
+
+    Private Sub showAbout(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutFileMysterToolStripMenuItem.Click
+        About.ShowDialog(Me)
+    End Sub
 End Class

@@ -6,6 +6,7 @@ Imports System.Windows.Forms
 Public Module Window
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly answers As New Queue(Of String)
+    Private ReadOnly picks As New Queue(Of String)
     Private WithEvents answerTimer As New Timer With {.Interval = 20}
     Private answered As Form
 
@@ -18,6 +19,7 @@ Public Module Window
     Public Function Open(ParamArray replies() As String) As FileMyster.Main
         Messages.Clear()
         answers.Clear()
+        picks.Clear()
         Answer(replies)
         Dim main = FileMyster.My.MyProject.Forms.Main
         main.Show()
@@ -33,8 +35,21 @@ Public Module Window
         answerTimer.Start()
     End Sub
 
+    ' The next file dialog is answered with this file.
+    Public Sub Pick(file As String)
+        picks.Enqueue(file)
+        answerTimer.Start()
+    End Sub
+
     Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
         For Each form As Form In Application.OpenForms
+            If form.GetType.Name = "DialogForm" AndAlso picks.Count > 0 Then
+                Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                Dim dialog = form.GetType.GetField("owner", flags).GetValue(form)
+                CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), Control).Text = picks.Dequeue()
+                CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                Return
+            End If
             If form.GetType.Name = "MessageBoxForm" AndAlso answers.Count > 0 AndAlso form IsNot answered Then
                 answered = form
                 Messages.Add(form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form))
@@ -57,6 +72,7 @@ Public Module Window
 
     ' Closes the window, answering the save question, and drops the default instance.
     Public Sub Close(Optional reply As String = "No")
+        answers.Clear()
         Answer(reply)
         FileMyster.My.MyProject.Forms.Main.Close()
         Pump()

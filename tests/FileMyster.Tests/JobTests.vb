@@ -2,7 +2,7 @@ Imports System.IO
 Imports Microsoft.Win32
 Imports Xunit
 
-Public Class SlotTests
+Public Class JobTests
     Implements IDisposable
 
     Private ReadOnly work As String = Fixture.NewFolder()
@@ -115,11 +115,18 @@ Public Class SlotTests
         main.DataGridView1.Rows(0).Selected = True
         main.syncToolStripButton.PerformClick()
         Window.Pump(Function() Directory.GetFiles(work & "/dst").Length > 10)
+        Window.Answer("No", "Cancel")
+        main.ExitToolStripMenuItem.PerformClick()
+        Window.Pump(Function() Window.Messages.Count = 2)
+        Assert.Equal("Files are still syncing, are you sure you want to quit?", Window.Messages(0))
+        Assert.True(main.Visible)
         main.StopSyncToolStripMenuItem.PerformClick()
         Window.Pump(Function() File.ReadAllText(Window.Folder & "/log.html").Contains("Cancelled"), 10)
         Assert.Contains("Syncing Operation Cancelled", File.ReadAllText(Window.Folder & "/log.html"))
         Assert.True(Directory.GetFiles(work & "/dst").Length < 3000)
         Assert.True(main.DataGridView1.Enabled AndAlso main.syncToolStripButton.Enabled)
+        ' the sync thread may still be ending when the window closes
+        Window.Answer("Yes")
     End Sub
 
     <Fact>
@@ -137,5 +144,119 @@ Public Class SlotTests
         Dim saved = File.ReadAllText(Window.Folder & "/fmconfig.xml")
         Assert.Contains("<count>1</count>", saved)
         Assert.Contains(",99,", saved)
+    End Sub
+
+    <Fact>
+    Public Sub LogIsExportedAndCleared()
+        File.AppendAllText(Window.Folder & "/log.html", "<body>entry</body> </html>")
+        Window.Pick(work & "/copy.html")
+        main.exportToolStripButton.PerformClick()
+        Assert.Equal(File.ReadAllText(Window.Folder & "/log.html"), File.ReadAllText(work & "/copy.html"))
+        main.ClearToolStripMenuItem.PerformClick()
+        Assert.Equal(Fixture.EmptyLog, File.ReadAllText(Window.Folder & "/log.html"))
+    End Sub
+
+    <Fact>
+    Public Sub ExportedSlotsImportRenumbered()
+        main.DataGridView1(12, 1).Value = "2231a"
+        Window.Pick(work & "/slots.xml")
+        main.ExportSlotsToolStripMenuItem.PerformClick()
+        Window.Pick(work & "/slots.xml")
+        main.ImportSlotsToolStripMenuItem.PerformClick()
+        Assert.Equal(4, main.DataGridView1.RowCount)
+        For Each column In {1, 2, 3, 4, 5, 6, 7, 8, 9, 11, 12, 13, 14}
+            Assert.Equal(main.DataGridView1(column, 1).Value, main.DataGridView1(column, 3).Value)
+        Next
+        Assert.Equal("4", main.DataGridView1(0, 3).Value)
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesAreAppliedStoredAndReadBack()
+        Dim timer As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Windows.Forms.Application.OpenForms.OfType(Of FileMyster.Preferences).FirstOrDefault()
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   dialog.dateFormatBox.Text = "yyyy-MM-dd"
+                                   dialog.trayBox.Checked = True
+                                   dialog.updateBox.Checked = False
+                                   dialog.toolbarStyleBox.SelectedIndex = 2
+                                   dialog.okBtn.PerformClick()
+                               End Sub
+        timer.Start()
+        main.PreferencesToolStripMenuItem.PerformClick()
+        Assert.Equal(Windows.Forms.ToolStripItemDisplayStyle.Text, main.syncToolStripButton.DisplayStyle)
+        Assert.True(main.NotifyIcon1.Visible)
+        Window.Close("Cancel")
+        Window.Close("No")
+        main = Window.Open()
+        Assert.Equal("yyyy-MM-dd", main.dateFormat)
+        Assert.Equal("HH:mm:ss", main.timeFormat)
+        Assert.Equal(1, main.trayChecked)
+        Assert.Equal(2, main.toolbarStyle)
+    End Sub
+
+    <Fact>
+    Public Sub HeaderMenuShowsAndHidesColumns()
+        main.FileTypesView.PerformClick()
+        Assert.False(main.DataGridView1.Columns(3).Visible OrElse main.FileTypesView.Checked)
+        main.backupDelFolderView.PerformClick()
+        Assert.True(main.DataGridView1.Columns(8).Visible AndAlso main.backupDelFolderView.Checked)
+        main.FileTypesView.PerformClick()
+        Assert.True(main.DataGridView1.Columns(3).Visible AndAlso main.FileTypesView.Checked)
+        main.IdView.PerformClick()
+        Window.Close("No")
+        Assert.Contains("<columnvisible>False,True,True,True,True,True,True,True,True,False</columnvisible>", File.ReadAllText(Window.Folder & "/fmconfig.xml"))
+    End Sub
+
+    <Fact>
+    Public Sub TrayIconRestoresAndQuits()
+        ' Xvfb has no window manager to minimize to, so the window is hidden as minimizing does
+        main.Hide()
+        main.OpenFileMysterToolStripMenuItem.PerformClick()
+        Assert.True(main.Visible AndAlso main.WindowState = Windows.Forms.FormWindowState.Normal)
+        Window.Answer("No")
+        main.QuitFileMysterToolStripMenuItem.PerformClick()
+        Window.Pump()
+        Assert.True(main.IsDisposed OrElse Not main.Visible)
+    End Sub
+
+    <Theory>
+    <InlineData("1.0.1", "New version 1.0.1 is available")>
+    <InlineData("1.1.0", "New version 1.1.0 is available")>
+    <InlineData("2.0.0", "New version 2.0.0 is available")>
+    <InlineData("1.0.0", "FileMyster is up to date")>
+    <InlineData("0.9.9", "FileMyster is up to date")>
+    <InlineData("", "Could not contact update server")>
+    Public Sub CheckForUpdateComparesTheServersVersion(version As String, expected As String)
+        Dim pad = AppDomain.CurrentDomain.BaseDirectory & "/filemysterpad.xml"
+        File.Delete(pad)
+        If version <> "" Then File.WriteAllText(pad, "<XML_DIZ_INFO><Program_Info><Program_Version>" & version & "</Program_Version></Program_Info></XML_DIZ_INFO>")
+        If Not expected.StartsWith("New") Then Window.Answer("OK")
+        main.CheckForUpdateToolStripMenuItem.PerformClick()
+        Window.Pump(Function() Window.Messages.Count > 0 OrElse main.updateBtn.Text <> "Checking for update")
+        If expected.StartsWith("New") Then
+            Assert.True(main.updateBtn.Visible)
+            Assert.Equal(expected, main.updateBtn.Text)
+        Else
+            Assert.StartsWith(expected, Window.Messages.Single())
+            Assert.False(main.updateBtn.Visible)
+        End If
+    End Sub
+
+    <Fact>
+    Public Sub AboutBoxShowsTheVersion()
+        Dim shown As String = ""
+        Dim timer As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler timer.Tick, Sub()
+                                   Dim about = Windows.Forms.Application.OpenForms.OfType(Of FileMyster.About).FirstOrDefault()
+                                   If about Is Nothing Then Return
+                                   timer.Stop()
+                                   shown = about.Text & "|" & about.LabelVersion.Text
+                                   about.Close()
+                               End Sub
+        timer.Start()
+        main.AboutFileMysterToolStripMenuItem.PerformClick()
+        Assert.Equal("About FileMyster|Version 1.0.0", shown)
     End Sub
 End Class
