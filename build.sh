@@ -19,6 +19,9 @@ export PATH="$PWD/stubs:$PATH" MONO_IOMAP=all XDG_CONFIG_HOME="$(mktemp -d)" NET
 cd bin
 # the update server stand-in, reached as the http proxy; the tests write its filemysterpad.xml
 mono UpdateServer.exe 8765 "$PWD/filemysterpad.xml" &
-trap 'kill $!' EXIT
+server=$!
 export http_proxy=http://127.0.0.1:8765
-xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" FileMyster.Tests.dll -noshadow -verbose
+status=0
+xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" FileMyster.Tests.dll -noshadow -verbose || status=$?
+kill $server
+exit $status

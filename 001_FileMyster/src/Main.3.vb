@@ -116,7 +116,7 @@ Partial Public Class Main
                         log &= "</h4><table width=760 align= center cellspacing=""0""> <tr><td width=30px style=""font-weight: bold"">No. <td width=640px style=""font-weight: bold"">File/Folder Name"
                         deletedCount = 1
 
-                        deleteMirror(DataGridView1(2, j).Value, j)
+                        deleteMirror(DataGridView1(2, j).Value & "\", j)
 
                         If deletedCount > 1 Then
                             log &= "</table><p>" & deletedCount - 1 & " Files/Folders Deleted</p><hr><br> </body> </html>"

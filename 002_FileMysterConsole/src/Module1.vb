@@ -473,7 +473,7 @@ Module Module1
                             deletedCount = 1
                             ' deletedCount starts at 1 and deleteMirror adds one per removed
                             ' entry, so deletedCount - 1 entries were removed.
-                            deleteMirror(dstArray(parsedSlot - 1), CInt(parsedSlot - 1))
+                            deleteMirror(dstArray(parsedSlot - 1) & "\", CInt(parsedSlot - 1))
                             ' With nothing removed the file is not rewritten. The heading added
                             ' above stays only in log, and the next syncSub reloads the log from
                             ' the file, dropping it.
@@ -624,7 +624,7 @@ Module Module1
                             End If
                             log = log & "</h4>" + "<table width=760 align= center cellspacing=""0""> <tr><td width=30px style=""font-weight: bold"">No. <td width=640px style=""font-weight: bold"">File/Folder Name"
                             deletedCount = 1
-                            deleteMirror(dstArray(i), i)
+                            deleteMirror(dstArray(i) & "\", i)
                             If deletedCount > 1 Then
                                 log = log & "</table><p>" & (deletedCount - 1).ToString + " Files/Folders Deleted</p>" & "<hr><br> </body> </html>"
 

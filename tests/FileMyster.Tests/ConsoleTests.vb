@@ -77,4 +77,13 @@ Public Class ConsoleTests
         Assert.Contains("command doesn't exist", output)
         Assert.EndsWith("FileMyster Console>" & Environment.NewLine & Environment.NewLine, output)
     End Sub
+
+    <Fact>
+    Public Sub HalfMirrorRemovesWhatTheSourceLacks()
+        Fixture.WriteSettings(folder, {New Fixture.Slot(folder & "/src", folder & "/dst2", "!doc;", "Half Mirror")})
+        Assert.Contains("Syncing Slot 1... Completed", Run("sync -1"))
+        Assert.Equal("alpha", File.ReadAllText(folder & "/dst2/a.txt"))
+        Assert.False(File.Exists(folder & "/dst2/back.txt") OrElse File.Exists(folder & "/dst2/sub/b.doc"))
+        Assert.Contains("1 Files/Folders Deleted", File.ReadAllText(folder & "/log.html"))
+    End Sub
 End Class

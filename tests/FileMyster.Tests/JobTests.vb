@@ -107,6 +107,63 @@ Public Class JobTests
         Assert.Contains("Files Synced", File.ReadAllText(Window.Folder & "/log.html"))
     End Sub
 
+    ' Syncs the chosen rows and waits for the summary message.
+    Private Function Sync(ParamArray rows() As Integer) As String
+        main.DataGridView1.ClearSelection()
+        For Each row In rows
+            main.DataGridView1.Rows(row).Selected = True
+        Next
+        Window.Messages.Clear()
+        Window.Answer("OK")
+        main.SyncToolStripMenuItem.PerformClick()
+        Window.Pump(Function() Window.Messages.Count > 0 AndAlso main.DataGridView1.Enabled)
+        Return Window.Messages.Single()
+    End Function
+
+    <Fact>
+    Public Sub MirrorsFiltersAndBackups()
+        File.WriteAllText(work & "/dst/old.txt", "old")
+        File.WriteAllText(work & "/dst/a.txt", "stale")
+        File.SetLastWriteTime(work & "/dst/a.txt", Now.AddHours(-1))
+        Directory.CreateDirectory(work & "/del")
+        Directory.CreateDirectory(work & "/over")
+        For Each cell In {3, 4, 8, 9}
+            main.DataGridView1(cell, 0).Value = {"!doc;", "Half Mirror", work & "/del", work & "/over"}(Array.IndexOf({3, 4, 8, 9}, cell))
+        Next
+        Sync(0)
+        Assert.Equal("alpha", File.ReadAllText(work & "/dst/a.txt"))
+        Assert.False(File.Exists(work & "/dst/old.txt") OrElse File.Exists(work & "/dst/sub/b.doc"))
+        Assert.Equal("old", File.ReadAllText(Directory.GetFiles(work & "/del", "old.txt", SearchOption.AllDirectories).Single()))
+        Assert.Equal("stale", File.ReadAllText(Directory.GetFiles(work & "/over", "a.txt", SearchOption.AllDirectories).Single()))
+        ' Full Mirror keeps what both sides hold: back.txt only in dst2 and sub only in src go
+        main.DataGridView1(3, 1).Value = ".*"
+        main.DataGridView1(4, 1).Value = "Full Mirror"
+        File.WriteAllText(work & "/dst2/a.txt", "stale")
+        File.SetLastWriteTime(work & "/dst2/a.txt", Now.AddHours(-1))
+        Sync(1)
+        Assert.Equal("alpha", File.ReadAllText(work & "/dst2/a.txt"))
+        Assert.False(File.Exists(work & "/dst2/back.txt") OrElse Directory.Exists(work & "/src/sub"))
+        Assert.Contains("Deleted Files From Destination", File.ReadAllText(Window.Folder & "/log.html"))
+    End Sub
+
+    <Fact>
+    Public Sub ShareSlotsConnectWithTheStoredUser()
+        Directory.CreateDirectory(work & "/bin")
+        File.WriteAllText(work & "/bin/Net", "#!/bin/sh" & vbLf & "printf '%s\n' ""$*"" >> " & work & "/net.log" & vbLf)
+        Process.Start("chmod", "+x " & work & "/bin/Net").WaitForExit()
+        Dim pathVariable = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", work & "/bin:" & pathVariable)
+        Try
+            main.DataGridView1(1, 0).Value = "\\localhost\share"
+            main.DataGridView1(11, 0).Value = "me"
+            main.DataGridView1(12, 0).Value = "2576a2737Z"
+            Assert.Contains("Slot 1 Failed to Sync", Sync(0))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", pathVariable)
+        End Try
+        Assert.Equal({"Use \\localhost\share /user:me pw", "Use \\localhost\share /delete"}, File.ReadAllLines(work & "/net.log"))
+    End Sub
+
     <Fact>
     Public Sub StopCancelsALongSync()
         For i = 1 To 3000
