@@ -63,13 +63,17 @@ Public Class JobTests
         Dim seen As String = ""
         OnDialog(Sub(dialog)
                      seen = String.Join("|", dialog.incFileTypeTextbox.Text, dialog.twoWayRadioButton.Checked, dialog.userDefinedRadioBtn.Checked, dialog.syncFreqTextBox.Text, dialog.syncFreqCombo.SelectedItem, dialog.srcAuthUsername.Text, dialog.srcAuthPassword.Text)
+                     Window.Answer("Yes")
+                     dialog.TabControl1.SelectedTab = dialog.TabPage2
+                     dialog.rstBtn.PerformClick()
+                     seen &= "|" & CStr(main.DataGridView1(7, 1).Value).Substring(0, 10)
                      dialog.excRadioButton.Checked = True
                      dialog.excFileTypeTextbox.Text = "tmp"
                      dialog.fullMirrorRadioButton.Checked = True
                  End Sub)
         main.DataGridView1.CurrentCell = main.DataGridView1(1, 1)
         main.EditSlotRightClickMenuItem.PerformClick()
-        Assert.Equal("txt;|True|True|2|Hours|me|2231a2323b", seen)
+        Assert.Equal("txt;|True|True|2|Hours|me|2231a2323b|" & Today.ToString("dd/MM/yyyy"), seen)
         Assert.Equal("!tmp;", main.DataGridView1(3, 1).Value)
         Assert.Equal("Full Mirror", main.DataGridView1(4, 1).Value)
         Assert.Equal("2231a2323b", main.DataGridView1(12, 1).Value)

@@ -81,4 +81,16 @@ Public Class MainTests
             Window.Close()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub StartUpCheckShowsANewerVersion()
+        WriteSlots()
+        File.WriteAllText(Window.Folder & "/fmconfig.xml", File.ReadAllText(Window.Folder & "/fmconfig.xml").Replace("<updatecheck>0<", "<updatecheck>1<"))
+        File.WriteAllText(AppDomain.CurrentDomain.BaseDirectory & "/filemysterpad.xml", "<XML_DIZ_INFO><Program_Info><Program_Version>1.2.3</Program_Version></Program_Info></XML_DIZ_INFO>")
+        Dim main = Window.Open()
+        Window.Pump(Function() main.updateBtn.Text <> "Checking for update")
+        Assert.True(main.updateBtn.Visible)
+        Assert.Equal("New version 1.2.3 is available", main.updateBtn.Text)
+        Window.Close()
+    End Sub
 End Class
