@@ -22,6 +22,7 @@ mono UpdateServer.exe 8765 "$PWD/filemysterpad.xml" &
 server=$!
 export http_proxy=http://127.0.0.1:8765
 status=0
-xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" FileMyster.Tests.dll -noshadow -verbose || status=$?
+xvfb-run -a mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" FileMyster.Tests.dll -noshadow -verbose -xml results.xml || status=$?
 kill $server
+sed -n 's/.*<assembly [^>]* passed="\([0-9]*\)" failed="\([0-9]*\)".*/tests: \1 passed, \2 failed/p' results.xml
 exit $status
