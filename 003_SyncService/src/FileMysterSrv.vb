@@ -36,15 +36,16 @@ Public Class FileMysterSrv
                 If folder = "" OrElse Not File.Exists(folder & "\fmconfig.xml") Then Continue For
                 Module1.path = folder
                 Module1.load()
+                Dim format As String = Module1.dateFormat & " " & Module1.timeFormat
                 Dim due As New List(Of String)
                 For i As Integer = 0 To count - 1
-                    If scheduleArray(i) <> "Off" AndAlso nextSyncArray(i) <> "" AndAlso DateTime.ParseExact(nextSyncArray(i), Module1.dateFormat & " " & Module1.timeFormat, Nothing) <= Now Then due.Add(i + 1)
+                    If scheduleArray(i) <> "Off" AndAlso nextSyncArray(i) <> "" AndAlso DateTime.ParseExact(nextSyncArray(i), format, Nothing) <= Now Then due.Add(i + 1)
                 Next
                 If due.Count = 0 Then Continue For
                 settings.SetValue("status", "1")
                 sync(String.Join(",", due))
                 For Each slot As Integer In due
-                    nextSyncArray(slot - 1) = nextSync(scheduleArray(slot - 1), DateTime.ParseExact(nextSyncArray(slot - 1), Module1.dateFormat & " " & Module1.timeFormat, Nothing)).ToString(Module1.dateFormat & " " & Module1.timeFormat)
+                    nextSyncArray(slot - 1) = nextSync(scheduleArray(slot - 1), DateTime.ParseExact(nextSyncArray(slot - 1), format, Nothing)).ToString(format)
                 Next
                 Dim doc As New Xml.XmlDocument()
                 doc.Load(folder & "\fmconfig.xml")

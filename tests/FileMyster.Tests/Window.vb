@@ -62,12 +62,17 @@ Public Module Window
         Next
     End Sub
 
-    Public Sub Pump(Optional until As Func(Of Boolean) = Nothing, Optional seconds As Integer = 20)
+    ' Runs the window's messages until the condition holds, or for a moment when there is none.
+    Public Sub Pump(Optional until As Func(Of Boolean) = Nothing, Optional seconds As Double = 20)
+        If until Is Nothing Then
+            seconds = 0.3
+            until = Function() False
+        End If
         Dim ends = Now.AddSeconds(seconds)
         Do
             Application.DoEvents()
             Threading.Thread.Sleep(10)
-        Loop While Now < ends AndAlso If(until Is Nothing, Now < ends.AddSeconds(0.3 - seconds), Not until())
+        Loop Until until() OrElse Now > ends
     End Sub
 
     ' Closes the window, answering the save question, and drops the default instance.
