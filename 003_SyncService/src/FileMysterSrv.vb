@@ -38,8 +38,9 @@ Public Class FileMysterSrv
                 Module1.load()
                 Dim format As String = Module1.dateFormat & " " & Module1.timeFormat
                 Dim due As New List(Of String)
-                For i As Integer = 0 To count - 1
-                    If scheduleArray(i) <> "Off" AndAlso nextSyncArray(i) <> "" AndAlso DateTime.ParseExact(nextSyncArray(i), format, Nothing) <= Now Then due.Add(i + 1)
+                Dim nextTime As DateTime
+                For i As Integer = 0 To nextSyncArray.Count - 1
+                    If scheduleArray(i) <> "Off" AndAlso DateTime.TryParseExact(nextSyncArray(i), format, Nothing, Globalization.DateTimeStyles.None, nextTime) AndAlso nextTime <= Now Then due.Add(i + 1)
                 Next
                 If due.Count = 0 Then Continue For
                 settings.SetValue("status", "1")

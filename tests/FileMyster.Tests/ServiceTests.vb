@@ -36,6 +36,36 @@ Public Class ServiceTests
     End Sub
 
     <Fact>
+    Public Sub CorruptSettingsAndOtherDateFormatsDoNotStopTheRun()
+        Dim other = Fixture.NewFolder()
+        Dim corrupt = Fixture.NewFolder()
+        Dim good = Fixture.NewFolder()
+        Dim due = Now.AddDays(-3).ToString(Format)
+        Fixture.WriteSettings(other, {New Fixture.Slot(other & "/src", other & "/odd", schedule:="08:30, Daily", nextSync:="12/31/2025 08:30:00"),
+                                      New Fixture.Slot(other & "/src", other & "/dst", schedule:="Every 5 Minutes", nextSync:=due)})
+        File.WriteAllText(corrupt & "/fmconfig.xml", "<FileMyster><src>")
+        Fixture.WriteSettings(good, {New Fixture.Slot(good & "/src", good & "/dst", schedule:="Every 5 Minutes", nextSync:=due)})
+        Dim settings = Registry.LocalMachine.CreateSubKey("SOFTWARE\filemyster")
+        Dim confPaths = settings.GetValue("confPaths", "")
+        settings.SetValue("confPaths", confPaths & other & "|" & corrupt & "|" & good & "|")
+        Try
+            Call New SyncService.FileMysterSrv().syncDueSlots()
+        Finally
+            settings.SetValue("confPaths", confPaths)
+        End Try
+        Assert.Equal("alpha", File.ReadAllText(other & "/dst/a.txt"))
+        Assert.Equal("alpha", File.ReadAllText(good & "/dst/a.txt"))
+        Assert.False(Directory.Exists(other & "/odd"))
+        Assert.Equal("<FileMyster><src>", File.ReadAllText(corrupt & "/fmconfig.xml"))
+        Module1.path = other
+        Module1.readXmlFile()
+        Assert.Equal("12/31/2025 08:30:00", Module1.nextSyncArray(0))
+        For Each made In {other, corrupt, good}
+            Directory.Delete(made, True)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub NextSyncFollowsEachFrequency()
         Dim service As New SyncService.FileMysterSrv()
         Dim past As New Date(2026, 1, 31, 8, 30, 0)
