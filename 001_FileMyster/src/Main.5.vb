@@ -113,15 +113,26 @@ Partial Public Class Main
         sizeArray.Clear()
         For j As Integer = 0 To DataGridView1.RowCount - 1
             Dim size As Double = 0
-            If DataGridView1.Rows(j).Selected AndAlso Directory.Exists(DataGridView1(1, j).Value) Then
-                For Each file As FileInfo In New DirectoryInfo(DataGridView1(1, j).Value).GetFiles("*", SearchOption.AllDirectories)
-                    size += file.Length
-                Next
-            End If
+            If DataGridView1.Rows(j).Selected AndAlso Directory.Exists(DataGridView1(1, j).Value) Then size = folderSize(New DirectoryInfo(DataGridView1(1, j).Value))
             sizeArray.Add(size.ToString)
             srcSize += size
         Next
     End Sub
+
+    'bytes under a folder, leaving out a folder it may not read, as the copy walk does
+    Private Function folderSize(ByVal folder As DirectoryInfo) As Double
+        Dim size As Double = 0
+        Try
+            For Each file As FileInfo In folder.GetFiles()
+                size += file.Length
+            Next
+            For Each subFolder As DirectoryInfo In folder.GetDirectories()
+                size += folderSize(subFolder)
+            Next
+        Catch ex As UnauthorizedAccessException
+        End Try
+        Return size
+    End Function
 
     Private Sub startSync(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles syncToolStripButton.Click, SyncToolStripMenuItem.Click
         setMenuItems()
@@ -214,8 +225,10 @@ Partial Public Class Main
         Return fields
     End Function
 
-    'flag 1 (closing) asks: Yes saves all, No saves the layout only, Cancel returns 0
+    'a corrupt settings file (xmlError) is left as it is; flag 1 (closing) asks: Yes saves all,
+    'No saves the layout only, Cancel returns 0
     Private Function saveChanges(ByVal flag As Integer) As Integer
+        If xmlError = 1 Then Return 1
         Dim answer As MsgBoxResult = MsgBoxResult.Yes
         If flag = 1 Then
             answer = MsgBox("Do you want to save the changes to your slots?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "FileMyster")
@@ -307,6 +320,11 @@ Partial Public Class Main
 
     Private Sub saveChangesClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveChangesToolStripMenuItem.Click
         saveChanges(0)
+    End Sub
+
+    'the tray icon goes with the window, before the display does
+    Private Sub Main_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        NotifyIcon1.Dispose()
     End Sub
 
     Private Sub quit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click, QuitFileMysterToolStripMenuItem.Click

@@ -63,7 +63,7 @@ Public Class MainTests
     Public Sub CorruptSettingsAreReportedAndKept()
         Directory.CreateDirectory(Window.Folder)
         File.WriteAllText(Window.Folder & "/fmconfig.xml", "<FileMyster><src>")
-        Window.Open("OK")
+        Window.Open("OK").SaveChangesToolStripMenuItem.PerformClick()
         Assert.Contains("corrupt", Window.Messages.Single())
         Window.Close()
         Assert.Equal("<FileMyster><src>", File.ReadAllText(Window.Folder & "/fmconfig.xml"))
