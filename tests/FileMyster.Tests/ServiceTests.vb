@@ -6,6 +6,18 @@ Imports Xunit
 Public Class ServiceTests
     Private Const Format As String = "dd/MM/yyyy HH:mm:ss"
 
+    ' One run of the service over these settings folders, listed in confPaths.
+    Private Sub RunService(ParamArray folders() As String)
+        Dim settings = Registry.LocalMachine.CreateSubKey("SOFTWARE\filemyster")
+        Dim confPaths = settings.GetValue("confPaths", "")
+        settings.SetValue("confPaths", confPaths & String.Join("|", folders) & "|")
+        Try
+            Call New SyncService.FileMysterSrv().syncDueSlots()
+        Finally
+            settings.SetValue("confPaths", confPaths)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub SyncsOnlyDueSlotsAndAdvancesTheirSchedule()
         Dim folder = Fixture.NewFolder()
@@ -13,18 +25,11 @@ Public Class ServiceTests
         Fixture.WriteSettings(folder, {New Fixture.Slot(folder & "/src", folder & "/dst", schedule:=due.Substring(11, 5) & ", Daily", nextSync:=due),
                                        New Fixture.Slot(folder & "/src", folder & "/later", schedule:="Every 5 Minutes", nextSync:=Now.AddHours(1).ToString(Format)),
                                        New Fixture.Slot(folder & "/src", folder & "/off", nextSync:=due)})
-        Dim settings = Registry.LocalMachine.CreateSubKey("SOFTWARE\filemyster")
-        Dim confPaths = settings.GetValue("confPaths", "")
-        settings.SetValue("confPaths", confPaths & folder & "|")
-        Try
-            Call New SyncService.FileMysterSrv().syncDueSlots()
-        Finally
-            settings.SetValue("confPaths", confPaths)
-        End Try
+        RunService(folder)
         Assert.Equal("alpha", File.ReadAllText(folder & "/dst/a.txt"))
         Assert.False(Directory.Exists(folder & "/later"))
         Assert.False(Directory.Exists(folder & "/off"))
-        Assert.Equal("0", settings.GetValue("status"))
+        Assert.Equal("0", Registry.LocalMachine.OpenSubKey("SOFTWARE\filemyster").GetValue("status"))
         Assert.Contains("Files Synced", File.ReadAllText(folder & "/log.html"))
         Module1.path = folder
         Module1.readXmlFile()
@@ -45,14 +50,7 @@ Public Class ServiceTests
                                       New Fixture.Slot(other & "/src", other & "/dst", schedule:="Every 5 Minutes", nextSync:=due)})
         File.WriteAllText(corrupt & "/fmconfig.xml", "<FileMyster><src>")
         Fixture.WriteSettings(good, {New Fixture.Slot(good & "/src", good & "/dst", schedule:="Every 5 Minutes", nextSync:=due)})
-        Dim settings = Registry.LocalMachine.CreateSubKey("SOFTWARE\filemyster")
-        Dim confPaths = settings.GetValue("confPaths", "")
-        settings.SetValue("confPaths", confPaths & other & "|" & corrupt & "|" & good & "|")
-        Try
-            Call New SyncService.FileMysterSrv().syncDueSlots()
-        Finally
-            settings.SetValue("confPaths", confPaths)
-        End Try
+        RunService(other, corrupt, good)
         Assert.Equal("alpha", File.ReadAllText(other & "/dst/a.txt"))
         Assert.Equal("alpha", File.ReadAllText(good & "/dst/a.txt"))
         Assert.False(Directory.Exists(other & "/odd"))
