@@ -358,6 +358,7 @@ Partial Public Class Main
     Private ReadOnly slotElements() As Integer = {0, 1, 2, 3, 5, 6, 7, 16, 17, 22, 23, 24, 25}
 
     Private Sub exportSlots(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExportSlotsToolStripMenuItem.Click
+        If xmlError = 1 Then Return
         With New SaveFileDialog With {.Filter = "Slots (*.xml)|*.xml"}
             If .ShowDialog(Me) <> DialogResult.OK Then Return
             Dim doc As New Xml.XmlDocument()

@@ -176,7 +176,7 @@ Partial Public Class Main
     'arraylist to hold the files for size count
     Private dots As String = "."
     'variable to hold the dots for the copied label in status bar
-    Private xmlError As Integer = 0
+    Friend xmlError As Integer = 0
     'variable to handle the error code for XML parsing error
     '==================================================================================
 

@@ -30,14 +30,16 @@ Public Class Preferences
         Main.toolbarStyle = toolbarStyleBox.SelectedIndex
         Main.setToolbarStyle(Main.toolbarStyle)
         Main.NotifyIcon1.Visible = trayBox.Checked
-        Dim doc As New Xml.XmlDocument()
-        doc.Load(Main.path & "\fmconfig.xml")
-        doc.SelectSingleNode("/FileMyster/trayicon").InnerText = Main.trayChecked
-        doc.SelectSingleNode("/FileMyster/dateformat").InnerText = Main.dateFormat
-        doc.SelectSingleNode("/FileMyster/timeformat").InnerText = Main.timeFormat
-        doc.SelectSingleNode("/FileMyster/updatecheck").InnerText = Main.updateChecked
-        doc.SelectSingleNode("/FileMyster/toolbarstyle").InnerText = Main.toolbarStyle
-        doc.Save(Main.path & "\fmconfig.xml")
+        If Main.xmlError <> 1 Then
+            Dim doc As New Xml.XmlDocument()
+            doc.Load(Main.path & "\fmconfig.xml")
+            doc.SelectSingleNode("/FileMyster/trayicon").InnerText = Main.trayChecked
+            doc.SelectSingleNode("/FileMyster/dateformat").InnerText = Main.dateFormat
+            doc.SelectSingleNode("/FileMyster/timeformat").InnerText = Main.timeFormat
+            doc.SelectSingleNode("/FileMyster/updatecheck").InnerText = Main.updateChecked
+            doc.SelectSingleNode("/FileMyster/toolbarstyle").InnerText = Main.toolbarStyle
+            doc.Save(Main.path & "\fmconfig.xml")
+        End If
         Close()
     End Sub
 End Class

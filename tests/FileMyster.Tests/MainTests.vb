@@ -63,7 +63,19 @@ Public Class MainTests
     Public Sub CorruptSettingsAreReportedAndKept()
         Directory.CreateDirectory(Window.Folder)
         File.WriteAllText(Window.Folder & "/fmconfig.xml", "<FileMyster><src>")
-        Window.Open("OK").SaveChangesToolStripMenuItem.PerformClick()
+        Dim main = Window.Open("OK")
+        main.SaveChangesToolStripMenuItem.PerformClick()
+        Dim timer As New Windows.Forms.Timer With {.Interval = 20}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Windows.Forms.Application.OpenForms.OfType(Of FileMyster.Preferences).FirstOrDefault()
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   dialog.okBtn.PerformClick()
+                               End Sub
+        timer.Start()
+        main.PreferencesToolStripMenuItem.PerformClick()
+        Window.Pick(work & "/slots.xml")
+        main.ExportSlotsToolStripMenuItem.PerformClick()
         Assert.Contains("corrupt", Window.Messages.Single())
         Window.Close()
         Assert.Equal("<FileMyster><src>", File.ReadAllText(Window.Folder & "/fmconfig.xml"))
