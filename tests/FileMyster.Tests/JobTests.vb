@@ -233,18 +233,13 @@ Public Class JobTests
 
     <Fact>
     Public Sub PreferencesAreAppliedStoredAndReadBack()
-        Dim timer As New Windows.Forms.Timer With {.Interval = 20}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Windows.Forms.Application.OpenForms.OfType(Of FileMyster.Preferences).FirstOrDefault()
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   dialog.dateFormatBox.Text = "yyyy-MM-dd"
-                                   dialog.trayBox.Checked = True
-                                   dialog.updateBox.Checked = False
-                                   dialog.toolbarStyleBox.SelectedIndex = 2
-                                   dialog.okBtn.PerformClick()
-                               End Sub
-        timer.Start()
+        Window.OnOpen(Of FileMyster.Preferences)(Sub(dialog)
+                                                     dialog.dateFormatBox.Text = "yyyy-MM-dd"
+                                                     dialog.trayBox.Checked = True
+                                                     dialog.updateBox.Checked = False
+                                                     dialog.toolbarStyleBox.SelectedIndex = 2
+                                                     dialog.okBtn.PerformClick()
+                                                 End Sub)
         main.PreferencesToolStripMenuItem.PerformClick()
         Assert.Equal(Windows.Forms.ToolStripItemDisplayStyle.Text, main.syncToolStripButton.DisplayStyle)
         Assert.True(main.NotifyIcon1.Visible)
@@ -308,15 +303,10 @@ Public Class JobTests
     <Fact>
     Public Sub AboutBoxShowsTheVersion()
         Dim shown As String = ""
-        Dim timer As New Windows.Forms.Timer With {.Interval = 20}
-        AddHandler timer.Tick, Sub()
-                                   Dim about = Windows.Forms.Application.OpenForms.OfType(Of FileMyster.About).FirstOrDefault()
-                                   If about Is Nothing Then Return
-                                   timer.Stop()
-                                   shown = about.Text & "|" & about.LabelVersion.Text
-                                   about.Close()
-                               End Sub
-        timer.Start()
+        Window.OnOpen(Of FileMyster.About)(Sub(about)
+                                               shown = about.Text & "|" & about.LabelVersion.Text
+                                               about.Close()
+                                           End Sub)
         main.AboutFileMysterToolStripMenuItem.PerformClick()
         Assert.Equal("About FileMyster|Version 1.0.0", shown)
     End Sub

@@ -65,14 +65,7 @@ Public Class MainTests
         File.WriteAllText(Window.Folder & "/fmconfig.xml", "<FileMyster><src>")
         Dim main = Window.Open("OK")
         main.SaveChangesToolStripMenuItem.PerformClick()
-        Dim timer As New Windows.Forms.Timer With {.Interval = 20}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Windows.Forms.Application.OpenForms.OfType(Of FileMyster.Preferences).FirstOrDefault()
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   dialog.okBtn.PerformClick()
-                               End Sub
-        timer.Start()
+        Window.OnOpen(Of FileMyster.Preferences)(Sub(dialog) dialog.okBtn.PerformClick())
         main.PreferencesToolStripMenuItem.PerformClick()
         Window.Pick(work & "/slots.xml")
         main.ExportSlotsToolStripMenuItem.PerformClick()

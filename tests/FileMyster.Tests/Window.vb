@@ -41,6 +41,18 @@ Public Module Window
         answerTimer.Start()
     End Sub
 
+    ' When a form of this type opens, it is handed to the action.
+    Public Sub OnOpen(Of T As Form)(act As Action(Of T))
+        Dim timer As New Timer With {.Interval = 20}
+        AddHandler timer.Tick, Sub()
+                                   Dim form = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                   If form Is Nothing Then Return
+                                   timer.Stop()
+                                   act(form)
+                               End Sub
+        timer.Start()
+    End Sub
+
     Private Sub answerTimer_Tick(sender As Object, e As EventArgs) Handles answerTimer.Tick
         For Each form As Form In Application.OpenForms
             If form.GetType.Name = "DialogForm" AndAlso picks.Count > 0 Then
