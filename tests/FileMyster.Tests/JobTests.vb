@@ -186,8 +186,9 @@ Public Class JobTests
         Assert.Contains("Syncing Operation Cancelled", File.ReadAllText(Window.Folder & "/log.html"))
         Assert.True(Directory.GetFiles(work & "/dst").Length < 3000)
         Assert.True(main.DataGridView1.Enabled AndAlso main.syncToolStripButton.Enabled)
-        ' the sync thread may still be ending when the window closes
-        Window.Answer("Yes")
+        ' the sync thread ends before the window closes
+        Dim syncing As Threading.Thread = GetType(FileMyster.Main).GetField("syThread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main)
+        Window.Pump(Function() Not syncing.IsAlive)
     End Sub
 
     <Fact>
