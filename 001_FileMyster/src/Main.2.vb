@@ -129,7 +129,7 @@ Partial Public Class Main
         showUpdateBtn("1")
         Dim versionReport As String
         ' open xml file
-        Dim xmlText As Xml.XmlTextReader
+        Dim xmlText As Xml.XmlTextReader = Nothing
         Dim XMLMajorVersion As Integer = 0
         Dim XMLMinorVersion As Integer = 0
         Dim XMLRevisionVersion As Integer = 0
@@ -157,11 +157,12 @@ Partial Public Class Main
                 showAvailableUpdate("New version " & XMLMajorVersion & "." & XMLMinorVersion & "." & XMLRevisionVersion & " is available")
             Else
                 showUpdateBtn("0")
-                MsgBox("FileMyster is up to date")
+                If startupFlag = 0 Then MsgBox("FileMyster is up to date")
             End If
         Catch ex As Exception
+            If xmlText IsNot Nothing Then xmlText.Close()
             showUpdateBtn("0")
-            MsgBox("Could not contact update server (" & ex.Message & ")")
+            If startupFlag = 0 Then MsgBox("Could not contact update server (" & ex.Message & ")")
         End Try
     End Sub
 

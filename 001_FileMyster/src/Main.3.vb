@@ -127,7 +127,8 @@ Partial Public Class Main
                         End If
                         '----------------------------------------------------
                     ElseIf (DataGridView1(4, j).Value = "Two Way" Or DataGridView1(4, j).Value = "Full Mirror") And Directory.Exists(DataGridView1(2, j).Value) Then
-                        errored = sync(j, 1, files, 2, 1)   'sync from dst folder to src folder (right to left)
+                        Dim reverseErrored As Integer = sync(j, 1, files, 2, 1)   'sync from dst folder to src folder (right to left)
+                        If errored = 0 Then errored = reverseErrored
                     End If
 
                     If DataGridView1(4, j).Value = "Full Mirror" Then
@@ -185,11 +186,11 @@ Partial Public Class Main
                     errCount += 1
                 End If
 
-                If DataGridView1(11, j).Value.Replace(" ", "") <> "" Then   'disconnect the src folder shared on the src pc as long as its remote
+                If DataGridView1.Rows(j).Selected AndAlso DataGridView1(11, j).Value.Replace(" ", "") <> "" Then   'disconnect the src folder shared on the src pc as long as its remote
                     Shell("Net Use " & Chr(34) & netArg(DataGridView1(1, j).Value) & Chr(34) & " /delete", AppWinStyle.Hide, True)
                 End If
 
-                If DataGridView1(13, j).Value.Replace(" ", "") <> "" Then   'disconnect the dst folder shared on the dst pc as long as its remote
+                If DataGridView1.Rows(j).Selected AndAlso DataGridView1(13, j).Value.Replace(" ", "") <> "" Then   'disconnect the dst folder shared on the dst pc as long as its remote
                     Shell("Net Use " & Chr(34) & netArg(DataGridView1(2, j).Value) & Chr(34) & " /delete", AppWinStyle.Hide, True)
                 End If
                 j += 1
@@ -211,6 +212,8 @@ Partial Public Class Main
                 MsgBox("No Slot(s) selected to sync", MsgBoxStyle.Information, "Sync Complete")
             End If
         Catch ex As Exception
+            progressHide()
+            toolStripEnable()
             resetMenuItems()
             While j < DataGridView1.RowCount
                 hideImage(j)
@@ -221,6 +224,7 @@ Partial Public Class Main
             Timer1.Enabled = False
             changeWindowTitle("FileMyster")
             changeNotifyIconText("FileMyster")
+            If Not TypeOf ex Is ThreadAbortException Then MsgBox("Sync failed (" & ex.Message & ")", MsgBoxStyle.Critical, "FileMyster")
         End Try
 
     End Sub
@@ -228,10 +232,12 @@ Partial Public Class Main
     Function sync(ByVal rowNum As Integer, ByVal flag As Integer, ByVal files() As String, ByVal srcDir As Integer, ByVal dstDir As Integer) As Integer
         'writes the log to html file
         syncCount = 1 'resets sync count in case previously synced
+        accessDenied = ""
         dir1 = DataGridView1(srcDir, rowNum).Value & "\"
         dir2 = DataGridView1(dstDir, rowNum).Value & "\"
 
         Try
+            If Not File.Exists(path & "\log.html") Then writeOriginalLog()
             Dim fileReader As StreamReader
             fileReader = New StreamReader(path & "\log.html")
             Dim stringReader As String = fileReader.ReadToEnd()
@@ -256,6 +262,7 @@ Partial Public Class Main
             If ipText.StartsWith("\\") Then
                 ipText = ipText.Remove(0, 2)    'strip the object to get the ip address
                 PS = pinger.Send(ipText.Remove(ipText.IndexOf("\")))
+                If PS.Status <> IPStatus.Success Then Throw New PingException(PS.Status.ToString)
             End If
 
             If flag = 0 Then
@@ -285,7 +292,7 @@ Partial Public Class Main
             End If
 
         Catch ex As PingException
-            log = log.Remove(log.Length - 327)
+            log = log.Remove(log.Length - 298)
             log &= "<h4 style= ""text-align:center"">No Files Were Synced (Network Host Unreachable)</h4><hr><br> </body> </html>"
             Dim fileReader As StreamWriter
             fileReader = New StreamWriter(path & "/log.html")
@@ -306,7 +313,7 @@ Partial Public Class Main
             syncCount = 1 'resets sync count in case previously synced
             Return 2
         Catch ex As DirectoryNotFoundException
-            log = log.Remove(log.Length - 327)
+            log = log.Remove(log.Length - 298)
             log &= "<h4 style= ""text-align:center"">No Files Were Synced (Selected folders invalid)</h4><hr><br> </body> </html>"
             Dim fileReader As StreamWriter
             fileReader = New StreamWriter(path & "/log.html")
@@ -315,14 +322,14 @@ Partial Public Class Main
             syncCount = 1 'resets sync count in case previously synced
             Return 3
         Catch ex As Exception
-            log = log.Remove(log.Length - 327)
+            log = log.Remove(log.Length - 298)
             log &= "<h4 style= ""text-align:center"">" & ex.Message & "</h4><hr><br> </body> </html>"
             Dim fileReader As StreamWriter
             fileReader = New StreamWriter(path & "/log.html")
             fileReader.Write(log)
             fileReader.Close()
             syncCount = 1 'resets sync count in case previously synced
-            Return 3
+            Return 4
         End Try
 
         syncCount = 1 'resets sync count in case previously synced

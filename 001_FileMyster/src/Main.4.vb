@@ -45,18 +45,18 @@ Partial Public Class Main
                         If Math.Floor(secondsDiff.TotalSeconds) > 0 Then
                             ' And binds tighter than Or, so a file passes in three cases: the list
                             ' starts with "!" and lacks its extension, the list has no "!" and
-                            ' holds it, or the list is ".*". Each entry is matched as the
-                            ' extension without its dot plus ";". For example, "!tmp;log;" skips
+                            ' holds it, or the list is ".*". Each entry is matched whole, as the
+                            ' lower-case extension without its dot. For example, "!tmp;log;" skips
                             ' .tmp and .log files, and "jpg;png;" copies only those two types.
-                            If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                            If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                                 fileName = relative
                                 If DataGridView1.Item(9, rowNum).Value <> String.Empty Then
-                                    ' The subfolder is the file's full path with dir1 and the file
-                                    ' name removed. For example, dir1 C:\Src and C:\Src\a\b.txt
+                                    ' The subfolder is the file's path relative to dir1 without the
+                                    ' file name. For example, dir1 C:\Src and C:\Src\a\b.txt
                                     ' give \a\, which is recreated under the backup folder.
-                                    If Not Directory.Exists(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                    If Not Directory.Exists(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
                                         Directory.CreateDirectory(backOverParentDir)
-                                        Directory.CreateDirectory(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                        Directory.CreateDirectory(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
                                     End If
                                     backUpOverwrittenFiles.Add(i)
 
@@ -68,19 +68,23 @@ Partial Public Class Main
 
                                 End If
                                 Try
-                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
-                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
-                                    syncCount += 1
-                                    syncedSize += filenames.Length
+                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
+                                        syncCount += 1
+                                        syncedSize += filenames.Length
+                                    ElseIf DataGridView1.Item(9, rowNum).Value <> String.Empty Then
+                                        File.Move(backOverParentDir & "\" & relative, dir2 & relative)
+                                    End If
                                 Catch ex As Exception
-                                    ' If the copy throws, any partly written destination is
-                                    ' deleted, so the file counts as missing on the next pass.
+                                    ' A copy that fails is not logged, and the moved out version
+                                    ' goes back. If the copy throws, any partly written destination
+                                    ' is deleted, so the file counts as missing on the next pass.
                                     IO.File.Delete(dir2 & relative)
                                 End Try
                             End If
                         End If
                     Else
-                        If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                        If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                             fileName = relative
                             ' In Full Mirror a matching source file with no copy under dir2 is not
                             ' copied. Instead it is taken out of the source: moved under the
@@ -88,9 +92,9 @@ Partial Public Class Main
                             If DataGridView1.Item(4, rowNum).Value = "Full Mirror" Then
                                 backUpDeletedFiles.Add(i)
                                 If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                                    If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                    If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
                                         Directory.CreateDirectory(backDelParentDir)
-                                        Directory.CreateDirectory(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                        Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
                                     End If
 
                                     File.Move(i, backDelParentDir & "\" & relative)
@@ -100,10 +104,11 @@ Partial Public Class Main
                                 End If
                             Else
                                 Try
-                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
-                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
-                                    syncCount += 1
-                                    syncedSize += filenames.Length
+                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
+                                        syncCount += 1
+                                        syncedSize += filenames.Length
+                                    End If
                                 Catch ex As Exception
                                     IO.File.Delete(dir2 & relative)
                                 End Try
@@ -129,9 +134,9 @@ Partial Public Class Main
                 If sizeThread.IsAlive = False AndAlso (Double.Parse(sizeArray.Item(rowNum)) = 0 Or srcSize = syncedSize) And (Directory.Exists(dir1) And Directory.Exists(dir2)) Then Exit Sub
             Next
         Catch ex As UnauthorizedAccessException
-            ' Only the last denied folder is kept, with a trailing comma, and the remaining
-            ' entries of this folder are skipped.
-            accessDenied = parent & ","
+            ' Each denied folder is added, with a trailing comma, and the remaining entries of
+            ' this folder are skipped.
+            accessDenied &= parent & ","
         End Try
         ' Unless the filter is ".*", empty folders under dir2 are pruned after every call, nested
         ' ones included.
@@ -166,35 +171,38 @@ Partial Public Class Main
                     If IO.File.Exists(dir2 & relative) Then
                         Dim secondsDiff As TimeSpan = IO.File.GetLastWriteTime(dir1 & relative) - IO.File.GetLastWriteTime(dir2 & relative)
                         If Math.Floor(secondsDiff.TotalSeconds) > 0 Then
-                            If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                            If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                                 fileName = relative
                                 If DataGridView1.Item(9, rowNum).Value <> String.Empty Then
-                                    If Not Directory.Exists(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                    If Not Directory.Exists(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
                                         Directory.CreateDirectory(backOverParentDir)
-                                        Directory.CreateDirectory(backOverParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                        Directory.CreateDirectory(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
                                     End If
                                     backUpOverwrittenFiles.Add(i)
                                     File.Move(dir2 & relative, backOverParentDir & "\" & relative)
                                 End If
                                 Try
-                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
-                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
-                                    syncCount += 1
-                                    syncedSize += filenames.Length
+                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
+                                        syncCount += 1
+                                        syncedSize += filenames.Length
+                                    ElseIf DataGridView1.Item(9, rowNum).Value <> String.Empty Then
+                                        File.Move(backOverParentDir & "\" & relative, dir2 & relative)
+                                    End If
                                 Catch ex As Exception
                                     IO.File.Delete(dir2 & relative)
                                 End Try
                             End If
                         End If
                     Else
-                        If DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or (DataGridView1.Item(3, rowNum).Value.Contains(filenames.Extension.Replace(".", "") + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                        If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                             fileName = relative
                             If DataGridView1.Item(4, rowNum).Value = "Full Mirror" Then
                                 backUpDeletedFiles.Add(i)
                                 If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                                    If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                                    If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
                                         Directory.CreateDirectory(backDelParentDir)
-                                        Directory.CreateDirectory(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, ""))
+                                        Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
                                     End If
                                     File.Move(i, backDelParentDir & "\" & relative)
                                 Else
@@ -202,10 +210,11 @@ Partial Public Class Main
                                 End If
                             Else
                                 Try
-                                    CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4)
-                                    log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
-                                    syncCount += 1
-                                    syncedSize += filenames.Length
+                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
+                                        syncCount += 1
+                                        syncedSize += filenames.Length
+                                    End If
                                 Catch ex As Exception
                                     IO.File.Delete(dir2 & relative)
                                 End Try
@@ -222,7 +231,7 @@ Partial Public Class Main
         Catch ex As UnauthorizedAccessException
             ' Only reached after an entry threw, so files(0) exists. The text before its last
             ' backslash names its folder, e.g. C:\Src\a\x.txt gives C:\Src\a.
-            accessDenied = files(0).Remove(files(0).LastIndexOf("\", files(0).Length)) + ","
+            accessDenied &= files(0).Remove(files(0).LastIndexOf("\", files(0).Length)) + ","
         End Try
     End Sub
     ''' <summary>
@@ -245,8 +254,9 @@ Partial Public Class Main
                 If IO.Directory.Exists(i) Then
                     If Not IO.Directory.Exists(dir1 & i.Replace(dir2, "")) Then
                         If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                            If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir1, "").Replace(filenames.Name, "")) Then
+                            If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
                                 Directory.CreateDirectory(backDelParentDir)
+                                Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
                             End If
                             ' The whole folder tree moves into the backup folder in one step,
                             ' keeping its path relative to dir2.
@@ -262,9 +272,9 @@ Partial Public Class Main
                 Else
                     If Not IO.File.Exists(dir1 & relative) Then
                         If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                            If Not Directory.Exists(backDelParentDir & "\" & filenames.FullName.Replace(dir2, "").Replace(filenames.Name, "")) Then
+                            If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
                                 Directory.CreateDirectory(backDelParentDir)
-                                Directory.CreateDirectory(backDelParentDir & "\" & filenames.FullName.Replace(dir2, "").Replace(filenames.Name, ""))
+                                Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
                             End If
                             File.Move(i, backDelParentDir & "\" & relative)
                         Else
@@ -279,7 +289,7 @@ Partial Public Class Main
                 If (dots.Length > 20) Then dots = "."
             Next
         Catch ex As UnauthorizedAccessException
-            accessDenied = parent & ","
+            accessDenied &= parent & ","
         End Try
     End Sub
     ''' <summary>
@@ -294,7 +304,7 @@ Partial Public Class Main
         For Each singleVal In x
 
             If IO.Directory.Exists(singleVal) Then
-                If (IO.Directory.GetFileSystemEntries(singleVal).Length = 0 And DataGridView1.Item(3, rowNum).Value <> ".*") Or (DataGridView1.Item(4, rowNum).Value = "Full Mirror" And (Not IO.Directory.Exists(dir1 & singleVal.Replace(parent, "")) Or Not IO.Directory.Exists(dir2 & singleVal.Replace(parent, "")))) Then
+                If (IO.Directory.GetFileSystemEntries(singleVal).Length = 0 And DataGridView1.Item(3, rowNum).Value <> ".*") Or (DataGridView1.Item(4, rowNum).Value = "Full Mirror" And (Not IO.Directory.Exists(dir1 & singleVal.Replace(dir1, "").Replace(dir2, "")) Or Not IO.Directory.Exists(dir2 & singleVal.Replace(dir1, "").Replace(dir2, "")))) Then
                     backUpDeletedFiles.Add(singleVal)
                     System.IO.Directory.Delete(singleVal, True)
                 Else

@@ -54,6 +54,8 @@ Public Class previewDialogue
     End Sub
     Private syThread As Thread
     Private Sub syncToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles syncToolStripButton.Click
+        ' The slot list stays off while the thread reads the rows, so they are not cleared under it.
+        previewSlotGridView1.Enabled = False
         syThread = New Thread(AddressOf syncThread)
         syThread.SetApartmentState(ApartmentState.STA)
         syThread.Start()
@@ -73,7 +75,7 @@ Public Class previewDialogue
         i = 0
         While i < previewDataGridView.RowCount
             If CBool(previewDataGridView.Item(0, i).Value) Then
-                backupText = previewDataGridView.Item(3, i).Value.ToString
+                backupText = previewDataGridView.Item(4, i).Value.ToString
                 If backupText.Contains("Backup") Then
                     MsgBox("back")
                 End If
@@ -87,6 +89,7 @@ Public Class previewDialogue
             End If
             i += 1
         End While
+        Me.Invoke(New MethodInvoker(Sub() previewSlotGridView1.Enabled = True))
 
     End Sub
     Public Function sync(ByVal rowNum As Integer, ByVal flag As Integer, ByVal files() As String, ByVal srcDir As Integer, ByVal dstDir As Integer) As Integer

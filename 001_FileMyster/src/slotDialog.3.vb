@@ -62,10 +62,10 @@ Partial Public Class slotDialog
         ElseIf overwrittenChkBox.Checked = True And Directory.Exists(overwrittenTextBox.Text) = False Then
             MsgBox("Invalid backup overwritten folder selected", MsgBoxStyle.Critical)
 
-        ElseIf (srcUserAuthRadioBtn.Checked = True And srcTextBox.Text.StartsWith("\\") = True And srcAuthUsername.Text.Replace(" ", "") = "" And srcAuthPassword.Text.Replace(" ", "") = "") Then
+        ElseIf (srcUserAuthRadioBtn.Checked = True And srcTextBox.Text.StartsWith("\\") = True And (srcAuthUsername.Text.Replace(" ", "") = "" Or srcAuthPassword.Text.Replace(" ", "") = "")) Then
             MsgBox("Source user authentication not set properly", MsgBoxStyle.Critical)
 
-        ElseIf (dstUserAuthRadioBtn.Checked = True And dstTextBox.Text.StartsWith("\\") = True And dstAuthUsername.Text.Replace(" ", "") = "" And dstAuthPassword.Text.Replace(" ", "") = "") Then
+        ElseIf (dstUserAuthRadioBtn.Checked = True And dstTextBox.Text.StartsWith("\\") = True And (dstAuthUsername.Text.Replace(" ", "") = "" Or dstAuthPassword.Text.Replace(" ", "") = "")) Then
             MsgBox("Destination user authentication not set properly", MsgBoxStyle.Critical)
 
         ElseIf (incRadioButton.Checked = True And incFileTypeTextbox.Text.Replace(" ", "") = "") Or (excRadioButton.Checked = True And excFileTypeTextbox.Text.Replace(" ", "") = "") Or validFormat = 0 Then

@@ -97,9 +97,11 @@ Partial Public Class slotDialog
 
         If schCheck.Checked Then
 
-            hourCombo.Enabled = True
-            minCombo.Enabled = True
-            freqCombo.Enabled = True
+            hourCombo.Enabled = scheduleRadioBtn.Checked
+            minCombo.Enabled = scheduleRadioBtn.Checked
+            freqCombo.Enabled = scheduleRadioBtn.Checked
+            syncFreqTextBox.Enabled = userDefinedRadioBtn.Checked
+            syncFreqCombo.Enabled = userDefinedRadioBtn.Checked
             scheduleRadioBtn.Enabled = True
             userDefinedRadioBtn.Enabled = True
 
@@ -109,6 +111,8 @@ Partial Public Class slotDialog
             hourCombo.Enabled = False
             minCombo.Enabled = False
             freqCombo.Enabled = False
+            syncFreqTextBox.Enabled = False
+            syncFreqCombo.Enabled = False
             scheduleRadioBtn.Enabled = False
             userDefinedRadioBtn.Enabled = False
             rstBtn.Enabled = False

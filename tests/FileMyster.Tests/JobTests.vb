@@ -94,6 +94,12 @@ Public Class JobTests
 
     <Fact>
     Public Sub SyncCopiesSelectedSlotsAndReports()
+        ' the first sync starts the log; a folder in the way of Makefile fails its copy
+        File.Delete(Window.Folder & "/log.html")
+        File.WriteAllText(work & "/src/D.TXT", "delta")
+        File.WriteAllText(work & "/src/Makefile", "")
+        File.WriteAllText(work & "/src/c.xt", "")
+        Directory.CreateDirectory(work & "/dst/Makefile")
         main.SelectAllToolStripMenuItem.PerformClick()
         Window.Answer("OK")
         main.syncToolStripButton.PerformClick()
@@ -103,12 +109,20 @@ Public Class JobTests
         Assert.Equal({"2 Slot(s) Synced" & vbNewLine}, Window.Messages)
         Assert.Equal("alpha", File.ReadAllText(work & "/dst/a.txt"))
         Assert.True(File.Exists(work & "/dst/sub/b.doc"))
-        Assert.True(File.Exists(work & "/src/back.txt"))
-        Assert.False(File.Exists(work & "/dst2/sub/b.doc"))
+        Assert.True(File.Exists(work & "/src/back.txt") AndAlso File.Exists(work & "/dst2/D.TXT"))
+        Assert.False(File.Exists(work & "/dst2/sub/b.doc") OrElse File.Exists(work & "/dst2/Makefile") OrElse File.Exists(work & "/dst2/c.xt"))
         Assert.Equal(Today.ToString("dd/MM/yyyy"), CStr(main.DataGridView1(5, 0).Value).Substring(0, 10))
         Assert.Equal("Sync Completed", main.statusLabel.Text)
         Assert.True(main.SyncToolStripMenuItem.Enabled AndAlso main.syncToolStripButton.Enabled AndAlso Not main.StopSyncToolStripMenuItem.Enabled)
         Assert.Contains("Files Synced", File.ReadAllText(Window.Folder & "/log.html"))
+        Assert.DoesNotContain("Makefile<td", File.ReadAllText(Window.Folder & "/log.html"))
+        ' the reverse pass of a Two Way slot does not hide a failed forward pass
+        main.DataGridView1(1, 1).Value = work & "/gone"
+        Assert.Contains("Slot 2 Failed to Sync (Invalid Src/Dst Folders)", Sync(1))
+        ' an error that stops the sync is shown and the window put back
+        main.DataGridView1(13, 0).Value = Nothing
+        Assert.StartsWith("Sync failed", Sync(0))
+        Assert.True(main.syncToolStripButton.Enabled AndAlso Not main.totalProgress.Visible)
     End Sub
 
     ' Syncs the chosen rows and waits for the summary message.
@@ -127,6 +141,8 @@ Public Class JobTests
     <Fact>
     Public Sub MirrorsFiltersAndBackups()
         File.WriteAllText(work & "/dst/old.txt", "old")
+        Directory.CreateDirectory(work & "/dst/sub/gone")
+        File.WriteAllText(work & "/dst/sub/gone/g.txt", "gone")
         File.WriteAllText(work & "/dst/a.txt", "stale")
         File.SetLastWriteTime(work & "/dst/a.txt", Now.AddHours(-1))
         Directory.CreateDirectory(work & "/del")
@@ -139,7 +155,12 @@ Public Class JobTests
         Assert.False(File.Exists(work & "/dst/old.txt") OrElse File.Exists(work & "/dst/sub/b.doc"))
         Assert.Equal("old", File.ReadAllText(Directory.GetFiles(work & "/del", "old.txt", SearchOption.AllDirectories).Single()))
         Assert.Equal("stale", File.ReadAllText(Directory.GetFiles(work & "/over", "a.txt", SearchOption.AllDirectories).Single()))
+        Assert.Equal("gone", File.ReadAllText(Directory.GetFiles(work & "/del", "g.txt", SearchOption.AllDirectories).Single()))
         ' Full Mirror keeps what both sides hold: back.txt only in dst2 and sub only in src go
+        For Each side In {"/src", "/dst2"}
+            Directory.CreateDirectory(work & side & "/both/deep")
+            File.WriteAllText(work & side & "/both/deep/c.txt", "gamma")
+        Next
         main.DataGridView1(3, 1).Value = ".*"
         main.DataGridView1(4, 1).Value = "Full Mirror"
         File.WriteAllText(work & "/dst2/a.txt", "stale")
@@ -147,6 +168,7 @@ Public Class JobTests
         Sync(1)
         Assert.Equal("alpha", File.ReadAllText(work & "/dst2/a.txt"))
         Assert.False(File.Exists(work & "/dst2/back.txt") OrElse Directory.Exists(work & "/src/sub"))
+        Assert.True(File.Exists(work & "/src/both/deep/c.txt") AndAlso File.Exists(work & "/dst2/both/deep/c.txt"))
         Assert.Contains("Deleted Files From Destination", File.ReadAllText(Window.Folder & "/log.html"))
     End Sub
 
