@@ -59,7 +59,7 @@ Module Module1
             load()
             Console.Write("FileMyster Console>")
             If i = 1 Then
-                command = Console.ReadLine()
+                command = If(Console.ReadLine(), "exit")
             Else
                 i = 1
             End If
@@ -127,38 +127,41 @@ Module Module1
         backupOverArray.Clear()
 
         Dim xmlReader1 As XmlTextReader = New XmlTextReader(path & "\fmconfig.xml")
-        ' No resolver is set, so no external DTD or entity is fetched while reading the
-        ' configuration.
-        xmlReader1.XmlResolver = Nothing
-        ' The reader only moves forward, so the elements must appear in the file in exactly this
-        ' order.
-        xmlReader1.ReadToFollowing("src")
-        src2 = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("dst")
-        dst2 = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("lastsync")
-        lastsync2 = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("nextsync")
-        nextsync2 = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("count")
-        ' count is the number of slots and decides how many entries are cut from each field below.
-        ' A non-numeric value throws and is reported by load.
-        count = Integer.Parse(xmlReader1.ReadString)
-        xmlReader1.ReadToFollowing("schedule")
-        schedule = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("type")
-        type = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("direction")
-        direction = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("backupdel")
-        backupDEL = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("backupover")
-        backupOVER = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("dateformat")
-        dateFormat = xmlReader1.ReadString
-        xmlReader1.ReadToFollowing("timeformat")
-        timeFormat = xmlReader1.ReadString
-        xmlReader1.Close()
+        Try
+            ' No resolver is set, so no external DTD or entity is fetched while reading the
+            ' configuration.
+            xmlReader1.XmlResolver = Nothing
+            ' The reader only moves forward, so the elements must appear in the file in exactly this
+            ' order.
+            xmlReader1.ReadToFollowing("src")
+            src2 = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("dst")
+            dst2 = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("lastsync")
+            lastsync2 = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("nextsync")
+            nextsync2 = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("count")
+            ' count is the number of slots and decides how many entries are cut from each field below.
+            ' A non-numeric value throws and is reported by load.
+            count = Integer.Parse(xmlReader1.ReadString)
+            xmlReader1.ReadToFollowing("schedule")
+            schedule = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("type")
+            type = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("direction")
+            direction = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("backupdel")
+            backupDEL = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("backupover")
+            backupOVER = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("dateformat")
+            dateFormat = xmlReader1.ReadString
+            xmlReader1.ReadToFollowing("timeformat")
+            timeFormat = xmlReader1.ReadString
+        Finally
+            xmlReader1.Close()
+        End Try
         xmlReader1 = Nothing
 
         If count > 0 Then
@@ -256,7 +259,7 @@ Module Module1
             Console.Write("Are you sure you want to clear the log(Yes,No)? ")
             ' Only "yes" or "no" are accepted, in any case and with spaces removed. Anything else
             ' leaves the log untouched.
-            Dim clearLog As String = Console.ReadLine.Replace(" ", "")
+            Dim clearLog As String = If(Console.ReadLine, "").Replace(" ", "")
             Console.WriteLine()
             If clearLog.ToLower = "yes" Then
                 If File.Exists(path & "\log.html") Then
@@ -487,9 +490,10 @@ Module Module1
 
                         ElseIf (directionArray(parsedSlot - 1) = "Two Way" Or directionArray(parsedSlot - 1) = "Full Mirror") And Directory.Exists(dstArray(parsedSlot - 1)) Then
                             ' Reverse pass from destination to source over the snapshot taken
-                            ' before the forward pass. Its result replaces the forward result, so
-                            ' the status printed below reflects this pass when it runs.
-                            result = syncSub(CInt(parsedSlot - 1), 1, dirFiles)
+                            ' before the forward pass. A failed forward pass keeps its result;
+                            ' otherwise this pass's result is printed below.
+                            Dim reverseResult As Integer = syncSub(CInt(parsedSlot - 1), 1, dirFiles)
+                            If result = 0 Then result = reverseResult
                         End If
 
                         If directionArray(parsedSlot - 1) = "Full Mirror" Then
@@ -635,7 +639,8 @@ Module Module1
 
 
                         ElseIf (directionArray(i) = "Two Way" Or directionArray(i) = "Full Mirror") And Directory.Exists(dstArray(i)) Then
-                            result = syncSub(i, 1, dirFiles)
+                            Dim reverseResult As Integer = syncSub(i, 1, dirFiles)
+                            If result = 0 Then result = reverseResult
                         End If
 
                         If directionArray(i) = "Full Mirror" Then
@@ -699,11 +704,12 @@ Module Module1
     ''' <summary>
     ''' Runs one pass for a slot. flag 0 copies source to destination over the whole tree. flag 1
     ''' copies destination to source, starting from files, a listing taken earlier. Returns 0 on
-    ''' success, 1 when pinging a network host throws, 2 when the thread is aborted, and 3 for a
-    ''' missing folder or any other exception.
+    ''' success, 1 when a network host does not answer its ping, 2 when the thread is aborted, 3
+    ''' for a missing folder and 4 for any other exception.
     ''' </summary>
     Public Function syncSub(ByVal slotNum As Integer, ByVal flag As Integer, ByVal files() As String) As Integer
         syncCount = 1
+        accessDenied = ""
 
         ''Sync SRC to DST
         If flag = 0 Then
@@ -721,10 +727,13 @@ Module Module1
         Dim logText As String
 
         Try
-            Dim sr As New StreamReader(path & "\log.html")
-            logText = sr.ReadToEnd
-            sr.Close()
-            sr.Dispose()
+            logText = ""
+            If File.Exists(path & "\log.html") Then
+                Dim sr As New StreamReader(path & "\log.html")
+                logText = sr.ReadToEnd
+                sr.Close()
+                sr.Dispose()
+            End If
 
             If logText.EndsWith("</body> </html>") Then
                 ' The 16 characters removed are " </body> </html>" with its leading space. The new
@@ -747,11 +756,12 @@ Module Module1
             Dim netPing As New System.Net.NetworkInformation.Ping
 
             Dim netReply As System.Net.NetworkInformation.PingReply
-            ' Only UNC paths are pinged; "\\srv\data\" pings "srv". Only a PingException leads to
-            ' return value 1.
+            ' Only UNC paths are pinged; "\\srv\data\" pings "srv". A ping that throws or gets no
+            ' answer leads to return value 1.
             If pingNetFolder.StartsWith("\\") Then
                 pingNetFolder = pingNetFolder.Remove(0, 2)
                 netReply = netPing.Send(pingNetFolder.Remove(pingNetFolder.IndexOf("\")))
+                If netReply.Status <> System.Net.NetworkInformation.IPStatus.Success Then Throw New System.Net.NetworkInformation.PingException(netReply.Status.ToString)
             End If
 
 
@@ -792,7 +802,7 @@ Module Module1
             sw.Close()
 
         Catch pingError As System.Net.NetworkInformation.PingException
-            log = log.Remove(log.Length - 327)
+            log = log.Remove(log.Length - 298)
             log = log + "<h4 style= ""text-align:center"">No Files Were Synced (Network Host Unreachable)</h4>" + "<hr><br> </body> </html>"
             Dim sw As New StreamWriter(path & "/log.html")
             sw.Write(log)
@@ -812,7 +822,7 @@ Module Module1
             syncCount = 1
             Return 2
         Catch folderError As System.IO.DirectoryNotFoundException
-            log = log.Remove(log.Length - 327)
+            log = log.Remove(log.Length - 298)
             log = log + "<h4 style= ""text-align:center"">No Files Were Synced (Selected folders invalid)</h4>" + "<hr><br> </body> </html>"
             Dim sw As New StreamWriter(path & "/log.html")
             sw.Write(log)
@@ -820,13 +830,13 @@ Module Module1
             syncCount = 1
             Return 3
         Catch ex As Exception
-            log = log.Remove(log.Length - 327)
+            log = log.Remove(log.Length - 298)
             log = log + "<h4 style= ""text-align:center"">" + ex.Message + "</h4>" + "<hr><br> </body> </html>"
             Dim sw As New StreamWriter(path & "/log.html")
             sw.Write(log)
             sw.Close()
             syncCount = 1
-            Return 3
+            Return 4
         End Try
 
         syncCount = 1
@@ -873,20 +883,20 @@ Module Module1
                     If Math.Floor(timeDifference.TotalSeconds) > 0 Then
                         ' typeArray holds extensions without dots, each ended by ";", such as
                         ' "jpg;png;". A leading "!" turns the list into an exclusion list, and
-                        ' ".*" matches every file. A file with no extension tests as ";", which
-                        ' any non-empty list contains.
-                        If ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";") = False) _
+                        ' ".*" matches every file. An entry must match the extension whole, in
+                        ' lower case, so a file with no extension matches none.
+                        If (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False) _
                         And (typeArray(slotNum).ToString.StartsWith("!"))) _
-                        Or ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";")) _
+                        Or (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";")) _
                         And (typeArray(slotNum).ToString.StartsWith("!") = False)) _
                         Or (typeArray(slotNum) = ".*") Then
                             If backupOverArray(slotNum) <> String.Empty Then
                                 ' The part between dir1 and the file name, e.g. "a\" for
                                 ' "C:\src\a\b.txt", is rebuilt under the backup folder so
                                 ' File.Move has an existing target folder.
-                                If Directory.Exists(backOverParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, "")) = False Then
+                                If Directory.Exists(backOverParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length)) = False Then
                                     Directory.CreateDirectory(backOverParentDir)
-                                    Directory.CreateDirectory(backOverParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, ""))
+                                    Directory.CreateDirectory(backOverParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length))
                                 End If
 
                                 backUpOverwrittenFiles.Add(entry)
@@ -897,9 +907,12 @@ Module Module1
                             Try
                                 ' Flag 4 leaves out COPY_FILE_FAIL_IF_EXISTS, so an existing
                                 ' target is replaced.
-                                CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4)
-                                log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
-                                syncCount += 1
+                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                    log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
+                                    syncCount += 1
+                                ElseIf backupOverArray(slotNum) <> String.Empty Then
+                                    File.Move(backOverParentDir & "\" & fileDir, dir2 & fileDir)
+                                End If
                             Catch ex As Exception
                                 ' If the copy or the log line throws, the destination file is
                                 ' removed.
@@ -910,8 +923,8 @@ Module Module1
                         End If
                     End If
                 Else
-                    If ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";") = False) And (typeArray(slotNum).ToString.StartsWith("!"))) _
-                  Or ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";")) And (typeArray(slotNum).ToString.StartsWith("!") = False)) _
+                    If (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False) And (typeArray(slotNum).ToString.StartsWith("!"))) _
+                  Or (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";")) And (typeArray(slotNum).ToString.StartsWith("!") = False)) _
                   Or (typeArray(slotNum) = ".*") Then
 
                         ' In Full Mirror a matching file missing from the other side is not
@@ -921,9 +934,9 @@ Module Module1
                             backUpDeletedFiles.Add(entry)
                             If backupDelArray(slotNum) <> String.Empty Then
 
-                                If Directory.Exists(backDelParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, "")) = False Then
+                                If Directory.Exists(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length)) = False Then
                                     Directory.CreateDirectory(backDelParentDir)
-                                    Directory.CreateDirectory(backDelParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, ""))
+                                    Directory.CreateDirectory(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length))
                                 End If
                                 File.Move(entry, backDelParentDir & "\" & fileDir)
                             Else
@@ -931,9 +944,10 @@ Module Module1
                             End If
                         Else
                             Try
-                                CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4)
-                                log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
-                                syncCount += 1
+                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                    log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
+                                    syncCount += 1
+                                End If
                             Catch ex As Exception
                                 File.Delete(dir2 + fileDir)
                             End Try
@@ -942,9 +956,9 @@ Module Module1
                 End If
             Next
         Catch accessError As UnauthorizedAccessException
-            ' Records the folder that could not be read; entries already handled in it stay
+            ' Adds the folder that could not be read; entries already handled in it stay
             ' processed.
-            accessDenied = parent & ","
+            accessDenied &= parent & ","
         End Try
         ' CreateDirectory above makes every source folder in the destination even when no file in
         ' it passes the type filter. With a filter, the folders left empty are removed afterwards.
@@ -981,24 +995,27 @@ Module Module1
                 ElseIf File.Exists(dir2 & fileDir) Then
                     Dim timeDifference As TimeSpan = File.GetLastWriteTime(dir1 & fileDir) - File.GetLastWriteTime(dir2 & fileDir)
                     If Math.Floor(timeDifference.TotalSeconds) > 0 Then
-                        If ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";") = False) _
+                        If (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False) _
                         And (typeArray(slotNum).ToString.StartsWith("!"))) _
-                        Or ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";")) _
+                        Or (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";")) _
                         And (typeArray(slotNum).ToString.StartsWith("!") = False)) _
                         Or (typeArray(slotNum) = ".*") Then
                             If backupOverArray(slotNum) <> String.Empty Then
-                                If Directory.Exists(backOverParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, "")) = False Then
+                                If Directory.Exists(backOverParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length)) = False Then
                                     Directory.CreateDirectory(backOverParentDir)
-                                    Directory.CreateDirectory(backOverParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, ""))
+                                    Directory.CreateDirectory(backOverParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length))
                                 End If
 
                                 backUpOverwrittenFiles.Add(entry)
                                 File.Move(dir2 & fileDir, backOverParentDir & "\" & fileDir)
                             End If
                             Try
-                                CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4)
-                                log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
-                                syncCount += 1
+                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                    log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
+                                    syncCount += 1
+                                ElseIf backupOverArray(slotNum) <> String.Empty Then
+                                    File.Move(backOverParentDir & "\" & fileDir, dir2 & fileDir)
+                                End If
                             Catch ex As Exception
                                 File.Delete(dir2 & fileDir)
                             End Try
@@ -1007,16 +1024,16 @@ Module Module1
                         End If
                     End If
                 Else
-                    If ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";") = False) And (typeArray(slotNum).ToString.StartsWith("!"))) _
-                  Or ((typeArray(slotNum).Contains(entryInfo.Extension.Replace(".", "") + ";")) And (typeArray(slotNum).ToString.StartsWith("!") = False)) _
+                    If (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False) And (typeArray(slotNum).ToString.StartsWith("!"))) _
+                  Or (((";" & typeArray(slotNum).ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";")) And (typeArray(slotNum).ToString.StartsWith("!") = False)) _
                   Or (typeArray(slotNum) = ".*") Then
                         If directionArray(slotNum) = "Full Mirror" Then
                             backUpDeletedFiles.Add(entry)
                             If backupDelArray(slotNum) <> String.Empty Then
 
-                                If Directory.Exists(backDelParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, "")) = False Then
+                                If Directory.Exists(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length)) = False Then
                                     Directory.CreateDirectory(backDelParentDir)
-                                    Directory.CreateDirectory(backDelParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, ""))
+                                    Directory.CreateDirectory(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length))
                                 End If
                                 File.Move(entry, backDelParentDir & "\" & fileDir)
                             Else
@@ -1024,9 +1041,10 @@ Module Module1
                             End If
                         Else
                             Try
-                                CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4)
-                                log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
-                                syncCount += 1
+                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                    log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
+                                    syncCount += 1
+                                End If
                             Catch ex As Exception
                                 File.Delete(dir2 + fileDir)
                             End Try
@@ -1036,7 +1054,7 @@ Module Module1
             Next
         Catch accessError As UnauthorizedAccessException
             ' The denied folder is taken from the first snapshot entry by cutting at its last "\".
-            accessDenied = files(0).Remove(files(0).LastIndexOf("\", files(0).Length)) & ","
+            accessDenied &= files(0).Remove(files(0).LastIndexOf("\", files(0).Length)) & ","
         End Try
     End Sub
 
@@ -1051,7 +1069,7 @@ Module Module1
         For Each entry As String In dirFiles
             If Directory.Exists(entry) Then
                 If ((Directory.GetFileSystemEntries(entry).Length = 0 And typeArray(slotNum) <> ".*")) _
-                    Or (directionArray(slotNum) = "Full Mirror" And (Not Directory.Exists(dir1 & entry.Replace(parent, "")) Or Not Directory.Exists(dir2 & entry.Replace(parent, "")))) Then
+                    Or (directionArray(slotNum) = "Full Mirror" And (Not Directory.Exists(dir1 & entry.Replace(dir2, "")) Or Not Directory.Exists(dir2 & entry.Replace(dir2, "")))) Then
                     backUpDeletedFiles.Add(entry)
                     ' Deletion is recursive, so a removed folder appears once in the list, with
                     ' none of its contents.
@@ -1081,8 +1099,9 @@ Module Module1
 
                     If Not Directory.Exists(dir1 & entry.Replace(dir2, "")) Then
                         If backupDelArray(slotNum) <> String.Empty Then
-                            If Directory.Exists(backDelParentDir & "\" & entryInfo.FullName.Replace(dir1, "").Replace(entryInfo.Name, "")) = False Then
+                            If Directory.Exists(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length)) = False Then
                                 Directory.CreateDirectory(backDelParentDir)
+                                Directory.CreateDirectory(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length))
                             End If
                             Directory.Move(entry, backDelParentDir & "\" & fileDir)
                         Else
@@ -1096,9 +1115,9 @@ Module Module1
                     End If
                 ElseIf Not File.Exists(dir1 & fileDir) Then
                     If backupDelArray(slotNum) <> String.Empty Then
-                        If Directory.Exists(backDelParentDir & "\" & entryInfo.FullName.Replace(dir2, "").Replace(entryInfo.Name, "")) = False Then
+                        If Directory.Exists(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length)) = False Then
                             Directory.CreateDirectory(backDelParentDir)
-                            Directory.CreateDirectory(backDelParentDir & "\" & entryInfo.FullName.Replace(dir2, "").Replace(entryInfo.Name, ""))
+                            Directory.CreateDirectory(backDelParentDir & "\" & fileDir.Remove(fileDir.Length - entryInfo.Name.Length))
                         End If
                         File.Move(entry, backDelParentDir & "\" & fileDir)
                     Else
@@ -1112,7 +1131,7 @@ Module Module1
 
             Next
         Catch accessError As UnauthorizedAccessException
-            accessDenied = parent & ","
+            accessDenied &= parent & ","
         End Try
     End Sub
 

@@ -41,20 +41,30 @@ Public Class ConsoleTests
 
     <Fact>
     Public Sub SyncCopiesTheSlotsAndLogsThem()
+        ' the first sync starts the log; a folder in the way of Makefile fails its copy
+        File.Delete(folder & "/log.html")
+        File.WriteAllText(folder & "/src/D.TXT", "delta")
+        File.WriteAllText(folder & "/src/Makefile", "")
+        File.WriteAllText(folder & "/src/c.xt", "")
+        Directory.CreateDirectory(folder & "/dst/Makefile")
         Dim output = Run("sync -a", "sync -2" & vbLf)
         Assert.Contains("Syncing Slot 1... Completed", output)
         Assert.Contains("Syncing Slot 2... Completed", output)
         Assert.Equal("alpha", File.ReadAllText(folder & "/dst/a.txt"))
         Assert.True(File.Exists(folder & "/dst/sub/b.doc"))
         ' slot 2 takes only .txt files, both ways
-        Assert.True(File.Exists(folder & "/dst2/a.txt"))
-        Assert.False(File.Exists(folder & "/dst2/sub/b.doc"))
+        Assert.True(File.Exists(folder & "/dst2/a.txt") AndAlso File.Exists(folder & "/dst2/D.TXT"))
+        Assert.False(File.Exists(folder & "/dst2/sub/b.doc") OrElse File.Exists(folder & "/dst2/Makefile") OrElse File.Exists(folder & "/dst2/c.xt"))
         Assert.True(File.Exists(folder & "/src/back.txt"))
         Dim log = File.ReadAllText(folder & "/log.html")
         Assert.Contains("<b>Source: </b>" & folder & "/src\", log)
         Assert.Contains("2 Files Synced", log)
         Assert.Contains("No Files Were Synced", log)
+        Assert.DoesNotContain("Makefile<td", log)
         Assert.Contains("usage: sync -s", Run("sync -ab"))
+        ' the reverse pass of a Two Way slot does not hide a failed forward pass
+        Fixture.WriteSettings(folder, {New Fixture.Slot(folder & "/gone", folder & "/dst2", direction:="Two Way")})
+        Assert.Contains("Syncing Slot 1...  Failed to Sync (Invalid Src/Dst Folders)", Run("sync -1"))
     End Sub
 
     <Fact>
@@ -79,11 +89,24 @@ Public Class ConsoleTests
     End Sub
 
     <Fact>
-    Public Sub HalfMirrorRemovesWhatTheSourceLacks()
-        Fixture.WriteSettings(folder, {New Fixture.Slot(folder & "/src", folder & "/dst2", "!doc;", "Half Mirror")})
-        Assert.Contains("Syncing Slot 1... Completed", Run("sync -1"))
+    Public Sub MirrorsRemoveWhatTheSourceLacks()
+        Directory.CreateDirectory(folder & "/dst2/sub/gone")
+        File.WriteAllText(folder & "/dst2/sub/gone/g.txt", "gone")
+        For Each side In {"/src", "/dst3"}
+            Directory.CreateDirectory(folder & side & "/sub/deep")
+            File.WriteAllText(folder & side & "/sub/deep/c.txt", "gamma")
+            File.WriteAllText(folder & side & "/a.txt", "alpha")
+        Next
+        Fixture.WriteSettings(folder, {New Fixture.Slot(folder & "/src", folder & "/dst2", "!doc;", "Half Mirror", backupDel:=folder & "/del"),
+                                       New Fixture.Slot(folder & "/src", folder & "/dst3", "txt;", "Full Mirror")})
+        Dim output = Run("sync -1,2")
+        Assert.Contains("Syncing Slot 1... Completed", output)
         Assert.Equal("alpha", File.ReadAllText(folder & "/dst2/a.txt"))
-        Assert.False(File.Exists(folder & "/dst2/back.txt") OrElse File.Exists(folder & "/dst2/sub/b.doc"))
-        Assert.Contains("1 Files/Folders Deleted", File.ReadAllText(folder & "/log.html"))
+        Assert.False(File.Exists(folder & "/dst2/back.txt") OrElse File.Exists(folder & "/dst2/sub/b.doc") OrElse Directory.Exists(folder & "/dst2/sub/gone"))
+        Assert.Contains("2 Files/Folders Deleted", File.ReadAllText(folder & "/log.html"))
+        Assert.Equal("gone", File.ReadAllText(Directory.GetFiles(folder & "/del", "g.txt", SearchOption.AllDirectories).Single()))
+        ' Full Mirror keeps a nested folder that both sides hold
+        Assert.Contains("Syncing Slot 2... Completed", output)
+        Assert.True(File.Exists(folder & "/src/sub/deep/c.txt") AndAlso File.Exists(folder & "/dst3/sub/deep/c.txt"))
     End Sub
 End Class
