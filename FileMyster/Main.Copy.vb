@@ -13,7 +13,7 @@ Partial Public Class Main
         ' stamped folders.
         backDelParentDir = DataGridView1.Item(8, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
         backOverParentDir = DataGridView1.Item(9, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
-        Dim CpyPrgRtnMe As New CopyProgressRoutine(AddressOf CopyProgress)
+        Dim progressRoutine As New CopyProgressRoutine(AddressOf CopyProgress)
         Try
             Dim dirs As String()
             dirs = Directory.GetFileSystemEntries(parent)
@@ -68,7 +68,7 @@ Partial Public Class Main
 
                                 End If
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
                                         log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
                                         syncCount += 1
                                         syncedSize += filenames.Length
@@ -104,7 +104,7 @@ Partial Public Class Main
                                 End If
                             Else
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
                                         log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
                                         syncCount += 1
                                         syncedSize += filenames.Length
@@ -150,7 +150,7 @@ Partial Public Class Main
         Dim dirinfo As New System.IO.DirectoryInfo(dir1)
         backDelParentDir = DataGridView1.Item(8, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
         backOverParentDir = DataGridView1.Item(9, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
-        Dim CpyPrgRtnMe As New CopyProgressRoutine(AddressOf CopyProgress)
+        Dim progressRoutine As New CopyProgressRoutine(AddressOf CopyProgress)
         Try
 
 
@@ -182,7 +182,7 @@ Partial Public Class Main
                                     File.Move(dir2 & relative, backOverParentDir & "\" & relative)
                                 End If
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
                                         log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
                                         syncCount += 1
                                         syncedSize += filenames.Length
@@ -210,7 +210,7 @@ Partial Public Class Main
                                 End If
                             Else
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, CpyPrgRtnMe, 0, Nothing, 4) <> 0 Then
+                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
                                         log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
                                         syncCount += 1
                                         syncedSize += filenames.Length

@@ -382,7 +382,7 @@ Partial Public Class Main
     End Sub
 
     'handles clicking stop button under form
-    Private Sub syncStopBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles stopToolStripButton.Click, StopSyncToolStripMenuItem.Click
+    Private Sub stopToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles stopToolStripButton.Click, StopSyncToolStripMenuItem.Click
         stopSync()
     End Sub
 

@@ -23,10 +23,10 @@ Partial Public Class Main
             j += 1
         End While
 
-        Dim srcIP, dstIP, srcPass, dstPass As String
+        Dim srcEncryptedPass, dstEncryptedPass, srcPass, dstPass As String
         Dim srcPssIndex, dstPssIndex As Integer
         Dim srcConvNum, dstConvNum As String
-        Dim fileReader As StreamWriter
+        Dim fileWriter As StreamWriter
 
         j = 0
         Dim errCount As Integer
@@ -39,27 +39,27 @@ Partial Public Class Main
                     loadingImage(j)
 
 
-                    srcIP = DataGridView1(12, j).Value
-                    dstIP = DataGridView1(14, j).Value
+                    srcEncryptedPass = DataGridView1(12, j).Value
+                    dstEncryptedPass = DataGridView1(14, j).Value
 
                     If DataGridView1(11, j).Value.Replace(" ", "") <> "" Then
                         srcPass = ""
-                        While srcIP.ToString <> ""   'convert the src pass from bite to ascii
+                        While srcEncryptedPass.ToString <> ""   'convert the src pass from bite to ascii
                             srcPssIndex = 0
-                            srcConvNum = srcIP.ToString.Substring(srcPssIndex, srcIP.ToString.IndexOf(getNextCharIndex(srcIP.ToString)))
+                            srcConvNum = srcEncryptedPass.ToString.Substring(srcPssIndex, srcEncryptedPass.ToString.IndexOf(getNextCharIndex(srcEncryptedPass.ToString)))
                             srcPass &= Chr(srcConvNum / 23)
-                            srcIP = srcIP.ToString.Remove(srcPssIndex, srcIP.ToString.IndexOf(getNextCharIndex(srcIP.ToString)) + 1)
+                            srcEncryptedPass = srcEncryptedPass.ToString.Remove(srcPssIndex, srcEncryptedPass.ToString.IndexOf(getNextCharIndex(srcEncryptedPass.ToString)) + 1)
                         End While
                         Shell("Net Use " & Chr(34) & netArg(DataGridView1(1, j).Value) & Chr(34) & " /user:" & Chr(34) & netArg(DataGridView1(11, j).Value) & Chr(34) & " " & Chr(34) & netArg(srcPass) & Chr(34), AppWinStyle.Hide, True)
                     End If
 
                     If DataGridView1(13, j).Value.Replace(" ", "") <> "" Then
                         dstPass = ""
-                        While dstIP.ToString <> ""   'convert the dst pass from bite to ascii
+                        While dstEncryptedPass.ToString <> ""   'convert the dst pass from bite to ascii
                             dstPssIndex = 0
-                            dstConvNum = dstIP.ToString.Substring(dstPssIndex, dstIP.ToString.IndexOf(getNextCharIndex(dstIP.ToString)))
+                            dstConvNum = dstEncryptedPass.ToString.Substring(dstPssIndex, dstEncryptedPass.ToString.IndexOf(getNextCharIndex(dstEncryptedPass.ToString)))
                             dstPass &= Chr(dstConvNum / 23)
-                            dstIP = dstIP.ToString.Remove(dstPssIndex, dstIP.ToString.IndexOf(getNextCharIndex(dstIP.ToString)) + 1)
+                            dstEncryptedPass = dstEncryptedPass.ToString.Remove(dstPssIndex, dstEncryptedPass.ToString.IndexOf(getNextCharIndex(dstEncryptedPass.ToString)) + 1)
                         End While
                         Shell("Net Use " & Chr(34) & netArg(DataGridView1(2, j).Value) & Chr(34) & " /user:" & Chr(34) & netArg(DataGridView1(13, j).Value) & Chr(34) & " " & Chr(34) & netArg(dstPass) & Chr(34), AppWinStyle.Hide, True)
                     End If
@@ -88,9 +88,9 @@ Partial Public Class Main
                             End If
                             log &= "<hr><br> </body> </html>"
 
-                            fileReader = New StreamWriter(path & "/log.html")
-                            fileReader.Write(log)
-                            fileReader.Close()
+                            fileWriter = New StreamWriter(path & "/log.html")
+                            fileWriter.Write(log)
+                            fileWriter.Close()
                         End If
                         backUpDeletedFiles.Clear()
 
@@ -100,9 +100,9 @@ Partial Public Class Main
                         log = log.Remove(log.Length - 24, 24)
                         log &= "<p><p>Overwritten Files were backed up to " & backOverParentDir & "</p><hr><br> </body> </html>"
 
-                        fileReader = New StreamWriter(path & "/log.html")
-                        fileReader.Write(log)
-                        fileReader.Close()
+                        fileWriter = New StreamWriter(path & "/log.html")
+                        fileWriter.Write(log)
+                        fileWriter.Close()
                     End If
                     backUpOverwrittenFiles.Clear()
 
@@ -121,9 +121,9 @@ Partial Public Class Main
                         If deletedCount > 1 Then
                             log &= "</table><p>" & deletedCount - 1 & " Files/Folders Deleted</p><hr><br> </body> </html>"
 
-                            fileReader = New StreamWriter(path & "/log.html")
-                            fileReader.Write(log)
-                            fileReader.Close()
+                            fileWriter = New StreamWriter(path & "/log.html")
+                            fileWriter.Write(log)
+                            fileWriter.Close()
                         End If
                         '----------------------------------------------------
                     ElseIf (DataGridView1(4, j).Value = "Two Way" Or DataGridView1(4, j).Value = "Full Mirror") And Directory.Exists(DataGridView1(2, j).Value) Then
@@ -149,9 +149,9 @@ Partial Public Class Main
                             End If
                             log &= "<hr><br> </body> </html>"
 
-                            fileReader = New StreamWriter(path & "/log.html")
-                            fileReader.Write(log)
-                            fileReader.Close()
+                            fileWriter = New StreamWriter(path & "/log.html")
+                            fileWriter.Write(log)
+                            fileWriter.Close()
                         End If
                         backUpDeletedFiles.Clear()
 
@@ -161,9 +161,9 @@ Partial Public Class Main
                         log = log.Remove(log.Length - 24, 24)
                         log &= "<p>Overwritten Files were backed up to " & backOverParentDir & "</p><hr><br> </body> </html>"
 
-                        fileReader = New StreamWriter(path & "/log.html")
-                        fileReader.Write(log)
-                        fileReader.Close()
+                        fileWriter = New StreamWriter(path & "/log.html")
+                        fileWriter.Write(log)
+                        fileWriter.Close()
                     End If
                     backUpOverwrittenFiles.Clear()
 
@@ -240,14 +240,14 @@ Partial Public Class Main
             If Not File.Exists(path & "\log.html") Then writeOriginalLog()
             Dim fileReader As StreamReader
             fileReader = New StreamReader(path & "\log.html")
-            Dim stringReader As String = fileReader.ReadToEnd()
+            Dim logText As String = fileReader.ReadToEnd()
             fileReader.Close()
             fileReader.Dispose()
 
-            If stringReader.EndsWith("</body> </html>") Then
-                log = stringReader.Remove(stringReader.Length - 16, 16)
+            If logText.EndsWith("</body> </html>") Then
+                log = logText.Remove(logText.Length - 16, 16)
             Else
-                log = stringReader
+                log = logText
             End If
             log &= "<body><p><b>Start Time: </b>" & Date.Now.ToString(dateFormat & " " & timeFormat) & "  </p>" _
                   & "<p><b>Source: </b>" & dir1 & " </p>" _
@@ -294,10 +294,10 @@ Partial Public Class Main
         Catch ex As PingException
             log = log.Remove(log.Length - 298)
             log &= "<h4 style= ""text-align:center"">No Files Were Synced (Network Host Unreachable)</h4><hr><br> </body> </html>"
-            Dim fileReader As StreamWriter
-            fileReader = New StreamWriter(path & "/log.html")
-            fileReader.Write(log)
-            fileReader.Close()
+            Dim fileWriter As StreamWriter
+            fileWriter = New StreamWriter(path & "/log.html")
+            fileWriter.Write(log)
+            fileWriter.Close()
             syncCount = 1 'resets sync count in case previously synced
             Return 1
         Catch ex As ThreadAbortException
@@ -306,28 +306,28 @@ Partial Public Class Main
             Else
                 log &= "</table><p><b>Syncing Operation Cancelled </b></p> <hr><br> </body> </html>"
             End If
-            Dim fileReader As StreamWriter
-            fileReader = New StreamWriter(path & "/log.html")
-            fileReader.Write(log)
-            fileReader.Close()
+            Dim fileWriter As StreamWriter
+            fileWriter = New StreamWriter(path & "/log.html")
+            fileWriter.Write(log)
+            fileWriter.Close()
             syncCount = 1 'resets sync count in case previously synced
             Return 2
         Catch ex As DirectoryNotFoundException
             log = log.Remove(log.Length - 298)
             log &= "<h4 style= ""text-align:center"">No Files Were Synced (Selected folders invalid)</h4><hr><br> </body> </html>"
-            Dim fileReader As StreamWriter
-            fileReader = New StreamWriter(path & "/log.html")
-            fileReader.Write(log)
-            fileReader.Close()
+            Dim fileWriter As StreamWriter
+            fileWriter = New StreamWriter(path & "/log.html")
+            fileWriter.Write(log)
+            fileWriter.Close()
             syncCount = 1 'resets sync count in case previously synced
             Return 3
         Catch ex As Exception
             log = log.Remove(log.Length - 298)
             log &= "<h4 style= ""text-align:center"">" & ex.Message & "</h4><hr><br> </body> </html>"
-            Dim fileReader As StreamWriter
-            fileReader = New StreamWriter(path & "/log.html")
-            fileReader.Write(log)
-            fileReader.Close()
+            Dim fileWriter As StreamWriter
+            fileWriter = New StreamWriter(path & "/log.html")
+            fileWriter.Write(log)
+            fileWriter.Close()
             syncCount = 1 'resets sync count in case previously synced
             Return 4
         End Try

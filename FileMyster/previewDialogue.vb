@@ -40,7 +40,7 @@ Public Class previewDialogue
         previewDataGridView.Controls.Add(ckBox)
     End Sub
     Private i As Integer
-    Private Sub schCheck_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckBox.CheckedChanged
+    Private Sub ckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckBox.CheckedChanged
         i = 0
         If previewDataGridView.RowCount > 0 Then
             previewDataGridView.Item(1, i).Selected = True

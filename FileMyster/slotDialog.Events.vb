@@ -7,7 +7,7 @@ Partial Public Class slotDialog
 
     End Sub
 
-    Private Sub FoldersDialog_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub slotDialog_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' clearing all fields in new group box '
         srcTextBox.Text = String.Empty
@@ -36,7 +36,7 @@ Partial Public Class slotDialog
 
     End Sub
 
-    Private Sub FoldersDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub slotDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         TabControl1.SelectedTab = TabPage1
 

@@ -854,7 +854,7 @@ Module Module1
 
         ' Kept in a local for the whole method so the delegate passed to CopyFileEx stays
         ' referenced while copies run.
-        Dim pp As New CopyProgressRoutine(AddressOf CopyProgress)
+        Dim progressRoutine As New CopyProgressRoutine(AddressOf CopyProgress)
         Try
             dirFiles = Directory.GetFileSystemEntries(parent)
             For Each entry As String In dirFiles
@@ -907,7 +907,7 @@ Module Module1
                             Try
                                 ' Flag 4 leaves out COPY_FILE_FAIL_IF_EXISTS, so an existing
                                 ' target is replaced.
-                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                If CopyFileEx(entry, dir2 & fileDir, progressRoutine, 0, 0, 4) <> 0 Then
                                     log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
                                     syncCount += 1
                                 ElseIf backupOverArray(slotNum) <> String.Empty Then
@@ -944,7 +944,7 @@ Module Module1
                             End If
                         Else
                             Try
-                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                If CopyFileEx(entry, dir2 & fileDir, progressRoutine, 0, 0, 4) <> 0 Then
                                     log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
                                     syncCount += 1
                                 End If
@@ -976,7 +976,7 @@ Module Module1
         backDelParentDir = backupDelArray(slotNum) + "\" + dirInfo.Name + "[" + DateTime.Now.ToString("ddMMyyyy-HHmmss") + "]"
         backOverParentDir = backupOverArray(slotNum) + "\" + dirInfo.Name + "[" + DateTime.Now.ToString("ddMMyyyy-HHmmss") + "]"
 
-        Dim pp As New CopyProgressRoutine(AddressOf CopyProgress)
+        Dim progressRoutine As New CopyProgressRoutine(AddressOf CopyProgress)
         Try
             For Each entry As String In files
                 Dim entryInfo As New FileInfo(entry)
@@ -1010,7 +1010,7 @@ Module Module1
                                 File.Move(dir2 & fileDir, backOverParentDir & "\" & fileDir)
                             End If
                             Try
-                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                If CopyFileEx(entry, dir2 & fileDir, progressRoutine, 0, 0, 4) <> 0 Then
                                     log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
                                     syncCount += 1
                                 ElseIf backupOverArray(slotNum) <> String.Empty Then
@@ -1041,7 +1041,7 @@ Module Module1
                             End If
                         Else
                             Try
-                                If CopyFileEx(entry, dir2 & fileDir, pp, 0, 0, 4) <> 0 Then
+                                If CopyFileEx(entry, dir2 & fileDir, progressRoutine, 0, 0, 4) <> 0 Then
                                     log = log + "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + fileDir + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
                                     syncCount += 1
                                 End If
