@@ -39,9 +39,9 @@ Partial Public Class Main
                 subroot.ChildNodes.Item(25).InnerText = DestinationPassText
             End If
             'writing display size of the window 
-            subroot.ChildNodes.Item(8).InnerText = winWidth.ToString & "," & winHeight.ToString
+            subroot.ChildNodes.Item(8).InnerText = winWidth & "," & winHeight
             'writing screen location of the window
-            subroot.ChildNodes.Item(11).InnerText = xLoc.ToString & "," & yLoc.ToString
+            subroot.ChildNodes.Item(11).InnerText = xLoc & "," & yLoc
             'writing column width of datagrid
             subroot.ChildNodes.Item(14).InnerText = DataGridView1.Columns.Item(0).Width.ToString & "," & _
             DataGridView1.Columns.Item(1).Width.ToString & "," & _
@@ -252,59 +252,59 @@ Partial Public Class Main
                 ' to Substring is the position of its "|". For "<1>C:\a|" this gives "<1>C:\a",
                 ' and removing through ">" leaves "C:\a". Entries must therefore appear in order,
                 ' and a value must never contain "|".
-                Dim srcText As String = srcString.Substring(srcString.IndexOf("<" & (j + 1).ToString), srcString.IndexOf("|")).ToString
+                Dim srcText As String = srcString.Substring(srcString.IndexOf("<" & (j + 1).ToString), srcString.IndexOf("|"))
                 srcText = srcText.Remove(0, srcText.IndexOf(">") + 1)
                 srcString = srcString.Remove(0, srcString.IndexOf("|") + 1)
 
-                Dim dstText As String = dstString.Substring(dstString.IndexOf("<" & (j + 1).ToString), dstString.IndexOf("|")).ToString
+                Dim dstText As String = dstString.Substring(dstString.IndexOf("<" & (j + 1).ToString), dstString.IndexOf("|"))
                 dstText = dstText.Remove(0, dstText.IndexOf(">") + 1)
                 dstString = dstString.Remove(0, dstString.IndexOf("|") + 1)
 
-                Dim typeText As String = typestring.Substring(typestring.IndexOf("<" & (j + 1).ToString), typestring.IndexOf("|")).ToString
+                Dim typeText As String = typestring.Substring(typestring.IndexOf("<" & (j + 1).ToString), typestring.IndexOf("|"))
                 typeText = typeText.Remove(0, typeText.IndexOf(">") + 1)
                 typestring = typestring.Remove(0, typestring.IndexOf("|") + 1)
 
-                Dim dirText As String = dirString.Substring(dirString.IndexOf("<" & (j + 1).ToString), dirString.IndexOf("|")).ToString
+                Dim dirText As String = dirString.Substring(dirString.IndexOf("<" & (j + 1).ToString), dirString.IndexOf("|"))
                 dirText = dirText.Remove(0, dirText.IndexOf(">") + 1)
                 dirString = dirString.Remove(0, dirString.IndexOf("|") + 1)
 
                 ' lastsyncInc is a field, not a local copy, so this loop trims it in place. After
                 ' loading it holds only what follows the last parsed entry, and the same goes for
                 ' nextsyncInc.
-                Dim lastsyncText As String = lastsyncInc.Substring(lastsyncInc.IndexOf("<" & (j + 1).ToString), lastsyncInc.IndexOf("|")).ToString
+                Dim lastsyncText As String = lastsyncInc.Substring(lastsyncInc.IndexOf("<" & (j + 1).ToString), lastsyncInc.IndexOf("|"))
                 lastsyncText = lastsyncText.Remove(0, lastsyncText.IndexOf(">") + 1)
                 lastsyncInc = lastsyncInc.Remove(0, lastsyncInc.IndexOf("|") + 1)
 
-                Dim schText As String = schString.Substring(schString.IndexOf("<" & (j + 1).ToString), schString.IndexOf("|")).ToString
+                Dim schText As String = schString.Substring(schString.IndexOf("<" & (j + 1).ToString), schString.IndexOf("|"))
                 schText = schText.Remove(0, schText.IndexOf(">") + 1)
                 schString = schString.Remove(0, schString.IndexOf("|") + 1)
 
-                Dim nextsyncText As String = nextsyncInc.Substring(nextsyncInc.IndexOf("<" & (j + 1).ToString), nextsyncInc.IndexOf("|")).ToString
+                Dim nextsyncText As String = nextsyncInc.Substring(nextsyncInc.IndexOf("<" & (j + 1).ToString), nextsyncInc.IndexOf("|"))
                 nextsyncText = nextsyncText.Remove(0, nextsyncText.IndexOf(">") + 1)
                 nextsyncInc = nextsyncInc.Remove(0, nextsyncInc.IndexOf("|") + 1)
 
-                Dim backDeleteText As String = backDeleteString.Substring(backDeleteString.IndexOf("<" & (j + 1).ToString), backDeleteString.IndexOf("|")).ToString
+                Dim backDeleteText As String = backDeleteString.Substring(backDeleteString.IndexOf("<" & (j + 1).ToString), backDeleteString.IndexOf("|"))
                 backDeleteText = backDeleteText.Remove(0, backDeleteText.IndexOf(">") + 1)
                 backDeleteString = backDeleteString.Remove(0, backDeleteString.IndexOf("|") + 1)
 
-                Dim backOverwriteText As String = backOverwriteString.Substring(backOverwriteString.IndexOf("<" & (j + 1).ToString), backOverwriteString.IndexOf("|")).ToString
+                Dim backOverwriteText As String = backOverwriteString.Substring(backOverwriteString.IndexOf("<" & (j + 1).ToString), backOverwriteString.IndexOf("|"))
                 backOverwriteText = backOverwriteText.Remove(0, backOverwriteText.IndexOf(">") + 1)
                 backOverwriteString = backOverwriteString.Remove(0, backOverwriteString.IndexOf("|") + 1)
 
 
-                Dim sourceUserText As String = sourceUserString.Substring(sourceUserString.IndexOf("<" & (j + 1).ToString), sourceUserString.IndexOf("|")).ToString
+                Dim sourceUserText As String = sourceUserString.Substring(sourceUserString.IndexOf("<" & (j + 1).ToString), sourceUserString.IndexOf("|"))
                 sourceUserText = sourceUserText.Remove(0, sourceUserText.IndexOf(">") + 1)
                 sourceUserString = sourceUserString.Remove(0, sourceUserString.IndexOf("|") + 1)
 
-                Dim sourcePassText As String = sourcePassString.Substring(sourcePassString.IndexOf("<" & (j + 1).ToString), sourcePassString.IndexOf("|")).ToString
+                Dim sourcePassText As String = sourcePassString.Substring(sourcePassString.IndexOf("<" & (j + 1).ToString), sourcePassString.IndexOf("|"))
                 sourcePassText = sourcePassText.Remove(0, sourcePassText.IndexOf(">") + 1)
                 sourcePassString = sourcePassString.Remove(0, sourcePassString.IndexOf("|") + 1)
 
-                Dim destinationUserText As String = destinationUserString.Substring(destinationUserString.IndexOf("<" & (j + 1).ToString), destinationUserString.IndexOf("|")).ToString
+                Dim destinationUserText As String = destinationUserString.Substring(destinationUserString.IndexOf("<" & (j + 1).ToString), destinationUserString.IndexOf("|"))
                 destinationUserText = destinationUserText.Remove(0, destinationUserText.IndexOf(">") + 1)
                 destinationUserString = destinationUserString.Remove(0, destinationUserString.IndexOf("|") + 1)
 
-                Dim destinationPassText As String = destinationPassString.Substring(destinationPassString.IndexOf("<" & (j + 1).ToString), destinationPassString.IndexOf("|")).ToString
+                Dim destinationPassText As String = destinationPassString.Substring(destinationPassString.IndexOf("<" & (j + 1).ToString), destinationPassString.IndexOf("|"))
                 destinationPassText = destinationPassText.Remove(0, destinationPassText.IndexOf(">") + 1)
                 destinationPassString = destinationPassString.Remove(0, destinationPassString.IndexOf("|") + 1)
 

@@ -15,13 +15,13 @@ Public Class previewDialogue
         ' Each slot string holds four-field records, every field ending in "|":
         ' "C:\a|D:\a|Copy|No|" gives one row. A field without a closing "|" makes Substring throw.
         While comp <> String.Empty
-            srcDir = comp.Substring(0, comp.IndexOf("|")).ToString
+            srcDir = comp.Substring(0, comp.IndexOf("|"))
             comp = comp.Remove(0, comp.IndexOf("|") + 1)
-            destDir = comp.Substring(0, comp.IndexOf("|")).ToString
+            destDir = comp.Substring(0, comp.IndexOf("|"))
             comp = comp.Remove(0, comp.IndexOf("|") + 1)
-            actionType = comp.Substring(0, comp.IndexOf("|")).ToString
+            actionType = comp.Substring(0, comp.IndexOf("|"))
             comp = comp.Remove(0, comp.IndexOf("|") + 1)
-            backupFlag = comp.Substring(0, comp.IndexOf("|")).ToString
+            backupFlag = comp.Substring(0, comp.IndexOf("|"))
             comp = comp.Remove(0, comp.IndexOf("|") + 1)
             previewDataGridView.Rows.Add(False, srcDir, destDir, actionType, backupFlag)
 
@@ -62,11 +62,9 @@ Public Class previewDialogue
 
     End Sub
     Private Sub syncThread()
-        Dim actionType, temp, backupText As String
-        temp = ""
+        Dim actionType, backupText As String
 
         Dim i As Integer = 0
-        Dim j = 0
         ' Every status icon is reset to empty before any row is processed.
         While (i < previewDataGridView.RowCount) 'initiale all cells
             hideImage(i)

@@ -134,7 +134,7 @@ Partial Public Class slotDialog
 
     Private Sub rstBtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rstBtn.Click
 
-        Dim result As New MsgBoxResult
+        Dim result As MsgBoxResult
 
         result = MsgBox("Are you sure you want to reset next sync date to today?", MsgBoxStyle.YesNo, "Reset new sync date")
 
@@ -142,24 +142,7 @@ Partial Public Class slotDialog
 
             If scheduleRadioBtn.Checked Then
                 ' setting next_sync to today with the corresponding clock '
-                Dim parsedString As String
-                Dim hourMin As String
-                Dim timeCell As DataGridViewCell
-                Dim dateString As String
-                Dim space As String
-                Dim finalDate As Date
-                Dim finalTime As String
-
-                timeCell = Main.DataGridView1.Item(7, row)
-                dateString = DateTime.Now.ToString(Main.dateFormat)
-                space = " "
-
-                hourMin = hourCombo.SelectedItem + ":" + minCombo.SelectedItem + ":00"
-                finalDate = DateTime.ParseExact(hourMin, "HH:mm:ss", Nothing)
-                finalTime = finalDate.ToString(Main.timeFormat)
-
-                parsedString = dateString + space + finalTime
-                timeCell.Value = parsedString
+                Main.DataGridView1.Item(7, row).Value = DateTime.Now.ToString(Main.dateFormat) + " " + DateTime.ParseExact(CStr(hourCombo.SelectedItem + ":" + minCombo.SelectedItem + ":00"), "HH:mm:ss", Nothing).ToString(Main.timeFormat)
             Else
                 ' setting next_sync to today with the current clock '
                 Main.DataGridView1.Item(7, row).Value = DateTime.Now.ToString(Main.dateFormat + " " + Main.timeFormat)

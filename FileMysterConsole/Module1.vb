@@ -174,19 +174,19 @@ Module Module1
                 ' argument, the index of the first "|", then takes exactly "<1>C:\a", the text
                 ' after ">" becomes the value, and the part through "|" is removed. Entries must
                 ' be in slot order, one per slot, each ending in "|", with no "|" inside a value.
-                parsedSRC = src2.Substring(src2.IndexOf("<" & (i + 1).ToString), src2.IndexOf("|")).ToString
+                parsedSRC = src2.Substring(src2.IndexOf("<" & (i + 1).ToString), src2.IndexOf("|"))
                 srcArray.Add(parsedSRC.Remove(0, parsedSRC.IndexOf(">") + 1))
                 src2 = src2.Remove(0, src2.IndexOf("|") + 1)
-                parsedDST = dst2.Substring(dst2.IndexOf("<" & (i + 1).ToString), dst2.IndexOf("|")).ToString
+                parsedDST = dst2.Substring(dst2.IndexOf("<" & (i + 1).ToString), dst2.IndexOf("|"))
                 dstArray.Add(parsedDST.Remove(0, parsedDST.IndexOf(">") + 1))
                 dst2 = dst2.Remove(0, dst2.IndexOf("|") + 1)
-                parsedType = type.Substring(type.IndexOf("<" & (i + 1).ToString), type.IndexOf("|")).ToString
+                parsedType = type.Substring(type.IndexOf("<" & (i + 1).ToString), type.IndexOf("|"))
                 typeArray.Add(parsedType.Remove(0, parsedType.IndexOf(">") + 1))
                 type = type.Remove(0, type.IndexOf("|") + 1)
-                parsedDirection = direction.Substring(direction.IndexOf("<" & (i + 1).ToString), direction.IndexOf("|")).ToString
+                parsedDirection = direction.Substring(direction.IndexOf("<" & (i + 1).ToString), direction.IndexOf("|"))
                 directionArray.Add(parsedDirection.Remove(0, parsedDirection.IndexOf(">") + 1))
                 direction = direction.Remove(0, direction.IndexOf("|") + 1)
-                parsedLastSync = lastsync2.Substring(lastsync2.IndexOf("<" & (i + 1).ToString), lastsync2.IndexOf("|")).ToString
+                parsedLastSync = lastsync2.Substring(lastsync2.IndexOf("<" & (i + 1).ToString), lastsync2.IndexOf("|"))
                 ' An empty last-sync value is shown as "-".
                 If parsedLastSync.Remove(0, parsedLastSync.IndexOf(">") + 1) <> "" Then
                     lastSyncArray.Add(parsedLastSync.Remove(0, parsedLastSync.IndexOf(">") + 1))
@@ -195,7 +195,7 @@ Module Module1
                 End If
 
                 lastsync2 = lastsync2.Remove(0, lastsync2.IndexOf("|") + 1)
-                parsedSchedule = schedule.Substring(schedule.IndexOf("<" & (i + 1).ToString), schedule.IndexOf("|")).ToString
+                parsedSchedule = schedule.Substring(schedule.IndexOf("<" & (i + 1).ToString), schedule.IndexOf("|"))
                 If parsedSchedule.Remove(0, parsedSchedule.IndexOf(">") + 1) <> "" Then
                     scheduleArray.Add(parsedSchedule.Remove(0, parsedSchedule.IndexOf(">") + 1))
                 Else
@@ -203,7 +203,7 @@ Module Module1
                 End If
                 schedule = schedule.Remove(0, schedule.IndexOf("|") + 1)
 
-                parsedBackupDel = backupDEL.Substring(backupDEL.IndexOf("<" & (i + 1).ToString), backupDEL.IndexOf("|")).ToString
+                parsedBackupDel = backupDEL.Substring(backupDEL.IndexOf("<" & (i + 1).ToString), backupDEL.IndexOf("|"))
                 If parsedBackupDel.Remove(0, parsedBackupDel.IndexOf(">") + 1) <> "" Then
                     ' An empty backup folder means no backup; later code tests for String.Empty
                     ' before moving files.
@@ -214,7 +214,7 @@ Module Module1
 
                 backupDEL = backupDEL.Remove(0, backupDEL.IndexOf("|") + 1)
 
-                parsedBackupOver = backupOVER.Substring(backupOVER.IndexOf("<" & (i + 1).ToString), backupOVER.IndexOf("|")).ToString
+                parsedBackupOver = backupOVER.Substring(backupOVER.IndexOf("<" & (i + 1).ToString), backupOVER.IndexOf("|"))
                 If parsedBackupOver.Remove(0, parsedBackupOver.IndexOf(">") + 1) <> "" Then
                     backupOverArray.Add(parsedBackupOver.Remove(0, parsedBackupOver.IndexOf(">") + 1))
                 Else
@@ -222,7 +222,7 @@ Module Module1
                 End If
                 backupOVER = backupOVER.Remove(0, backupOVER.IndexOf("|") + 1)
 
-                parsedNextSync = nextsync2.Substring(nextsync2.IndexOf("<" & (i + 1).ToString), nextsync2.IndexOf("|")).ToString
+                parsedNextSync = nextsync2.Substring(nextsync2.IndexOf("<" & (i + 1).ToString), nextsync2.IndexOf("|"))
                 If parsedNextSync.Remove(0, parsedNextSync.IndexOf(">") + 1) <> "" Then
                     nextSyncArray.Add(parsedNextSync.Remove(0, parsedNextSync.IndexOf(">") + 1))
                 Else
