@@ -15,26 +15,26 @@ Partial Public Class Main
         backOverParentDir = DataGridView1.Item(9, rowNum).Value & "\" & dirinfo.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
         Dim progressRoutine As New CopyProgressRoutine(AddressOf CopyProgress)
         Try
-            Dim dirs As String()
-            dirs = Directory.GetFileSystemEntries(parent)
-            Dim filenames As System.IO.FileInfo
+            Dim dirFiles As String()
+            dirFiles = Directory.GetFileSystemEntries(parent)
+            Dim entryInfo As System.IO.FileInfo
             Dim relative As String
-            For Each i As String In dirs
+            For Each entry As String In dirFiles
 
-                filenames = New System.IO.FileInfo(i)
-                relative = i
+                entryInfo = New System.IO.FileInfo(entry)
+                relative = entry
                 ' Every occurrence of dir1 is removed from the entry path, leaving a path such as
                 ' \a\b.txt that is appended to dir1 or dir2.
                 relative = relative.Replace(dir1, "")
-                If IO.Directory.Exists(i) Then
+                If IO.Directory.Exists(entry) Then
                     ' In Full Mirror with the destination folder missing, the walk goes in without
                     ' creating it. Otherwise CreateDirectory, which does nothing for an existing
                     ' folder, makes sure it exists first.
                     If DataGridView1.Item(4, rowNum).Value = "Full Mirror" And Not IO.Directory.Exists(dir2 & relative) Then
-                        copyDirectory(i, rowNum)
+                        copyDirectory(entry, rowNum)
                     Else
                         IO.Directory.CreateDirectory(dir2 & relative)
-                        copyDirectory(i, rowNum)
+                        copyDirectory(entry, rowNum)
                     End If
                 Else
                     If IO.File.Exists(dir2 & relative) Then
@@ -48,17 +48,17 @@ Partial Public Class Main
                             ' holds it, or the list is ".*". Each entry is matched whole, as the
                             ' lower-case extension without its dot. For example, "!tmp;log;" skips
                             ' .tmp and .log files, and "jpg;png;" copies only those two types.
-                            If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                            If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                                 fileName = relative
                                 If DataGridView1.Item(9, rowNum).Value <> String.Empty Then
                                     ' The subfolder is the file's path relative to dir1 without the
                                     ' file name. For example, dir1 C:\Src and C:\Src\a\b.txt
                                     ' give \a\, which is recreated under the backup folder.
-                                    If Not Directory.Exists(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
+                                    If Not Directory.Exists(backOverParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length)) Then
                                         Directory.CreateDirectory(backOverParentDir)
-                                        Directory.CreateDirectory(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
+                                        Directory.CreateDirectory(backOverParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length))
                                     End If
-                                    backUpOverwrittenFiles.Add(i)
+                                    backUpOverwrittenFiles.Add(entry)
 
                                     ' The old destination file is moved out before CopyFileEx
                                     ' runs, so the overwritten version survives in the backup
@@ -68,10 +68,10 @@ Partial Public Class Main
 
                                 End If
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
-                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
+                                    If CopyFileEx(entry, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
                                         syncCount += 1
-                                        syncedSize += filenames.Length
+                                        syncedSize += entryInfo.Length
                                     ElseIf DataGridView1.Item(9, rowNum).Value <> String.Empty Then
                                         File.Move(backOverParentDir & "\" & relative, dir2 & relative)
                                     End If
@@ -84,30 +84,30 @@ Partial Public Class Main
                             End If
                         End If
                     Else
-                        If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                        If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                             fileName = relative
                             ' In Full Mirror a matching source file with no copy under dir2 is not
                             ' copied. Instead it is taken out of the source: moved under the
                             ' deleted-files backup folder when column 8 is set, otherwise deleted.
                             If DataGridView1.Item(4, rowNum).Value = "Full Mirror" Then
-                                backUpDeletedFiles.Add(i)
+                                backUpDeletedFiles.Add(entry)
                                 If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                                    If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
+                                    If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length)) Then
                                         Directory.CreateDirectory(backDelParentDir)
-                                        Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
+                                        Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length))
                                     End If
 
-                                    File.Move(i, backDelParentDir & "\" & relative)
+                                    File.Move(entry, backDelParentDir & "\" & relative)
 
                                 Else
-                                    IO.File.Delete(i)
+                                    IO.File.Delete(entry)
                                 End If
                             Else
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
-                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
+                                    If CopyFileEx(entry, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
                                         syncCount += 1
-                                        syncedSize += filenames.Length
+                                        syncedSize += entryInfo.Length
                                     End If
                                 Catch ex As Exception
                                     IO.File.Delete(dir2 & relative)
@@ -154,38 +154,38 @@ Partial Public Class Main
         Try
 
 
-            Dim filenames As System.IO.FileInfo
+            Dim entryInfo As System.IO.FileInfo
             Dim relative As String
-            For Each i As String In files
-                filenames = New System.IO.FileInfo(i)
-                relative = i
+            For Each entry As String In files
+                entryInfo = New System.IO.FileInfo(entry)
+                relative = entry
                 relative = relative.Replace(dir1, "")
-                If IO.Directory.Exists(i) Then
+                If IO.Directory.Exists(entry) Then
                     If DataGridView1.Item(4, rowNum).Value = "Full Mirror" And Not IO.Directory.Exists(dir2 & relative) Then
-                        copyDirectory(i, rowNum)
+                        copyDirectory(entry, rowNum)
                     Else
                         IO.Directory.CreateDirectory(dir2 & relative)
-                        copyDirectory(i, rowNum)
+                        copyDirectory(entry, rowNum)
                     End If
                 Else
                     If IO.File.Exists(dir2 & relative) Then
                         Dim secondsDiff As TimeSpan = IO.File.GetLastWriteTime(dir1 & relative) - IO.File.GetLastWriteTime(dir2 & relative)
                         If Math.Floor(secondsDiff.TotalSeconds) > 0 Then
-                            If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                            If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                                 fileName = relative
                                 If DataGridView1.Item(9, rowNum).Value <> String.Empty Then
-                                    If Not Directory.Exists(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
+                                    If Not Directory.Exists(backOverParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length)) Then
                                         Directory.CreateDirectory(backOverParentDir)
-                                        Directory.CreateDirectory(backOverParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
+                                        Directory.CreateDirectory(backOverParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length))
                                     End If
-                                    backUpOverwrittenFiles.Add(i)
+                                    backUpOverwrittenFiles.Add(entry)
                                     File.Move(dir2 & relative, backOverParentDir & "\" & relative)
                                 End If
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
-                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>Overwritten"
+                                    If CopyFileEx(entry, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>Overwritten"
                                         syncCount += 1
-                                        syncedSize += filenames.Length
+                                        syncedSize += entryInfo.Length
                                     ElseIf DataGridView1.Item(9, rowNum).Value <> String.Empty Then
                                         File.Move(backOverParentDir & "\" & relative, dir2 & relative)
                                     End If
@@ -195,25 +195,25 @@ Partial Public Class Main
                             End If
                         End If
                     Else
-                        If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & filenames.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
+                        If (";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") = False And DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!") Or ((";" & DataGridView1.Item(3, rowNum).Value.ToString.TrimStart("!"c)).Contains(";" & entryInfo.Extension.Replace(".", "").ToLower + ";") And Not DataGridView1.Item(3, rowNum).Value.ToString.StartsWith("!")) Or DataGridView1.Item(3, rowNum).Value = ".*" Then
                             fileName = relative
                             If DataGridView1.Item(4, rowNum).Value = "Full Mirror" Then
-                                backUpDeletedFiles.Add(i)
+                                backUpDeletedFiles.Add(entry)
                                 If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                                    If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
+                                    If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length)) Then
                                         Directory.CreateDirectory(backDelParentDir)
-                                        Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
+                                        Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length))
                                     End If
-                                    File.Move(i, backDelParentDir & "\" & relative)
+                                    File.Move(entry, backDelParentDir & "\" & relative)
                                 Else
-                                    IO.File.Delete(i)
+                                    IO.File.Delete(entry)
                                 End If
                             Else
                                 Try
-                                    If CopyFileEx(i, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
-                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(filenames.Length) + "<td width=60px>New"
+                                    If CopyFileEx(entry, dir2 & relative, progressRoutine, 0, Nothing, 4) <> 0 Then
+                                        log += "<tr><td width=30px>" + syncCount.ToString + "<td width=610px>" + relative + "<td width=60px>" + bitRepresentation(entryInfo.Length) + "<td width=60px>New"
                                         syncCount += 1
-                                        syncedSize += filenames.Length
+                                        syncedSize += entryInfo.Length
                                     End If
                                 Catch ex As Exception
                                     IO.File.Delete(dir2 & relative)
@@ -244,43 +244,43 @@ Partial Public Class Main
             Dim folder As System.IO.DirectoryInfo
             folder = New System.IO.DirectoryInfo(dir2)
             backDelParentDir = DataGridView1.Item(8, rowNum).Value & "\" & folder.Name & "[" & DateTime.Now.ToString("ddMMyyyy-HHmmss") & "]"
-            Dim dirs As String() = Directory.GetFileSystemEntries(parent)
-            Dim filenames As System.IO.FileInfo
+            Dim dirFiles As String() = Directory.GetFileSystemEntries(parent)
+            Dim entryInfo As System.IO.FileInfo
             Dim relative As String
-            For Each i As String In dirs
-                filenames = New System.IO.FileInfo(i)
-                relative = i
+            For Each entry As String In dirFiles
+                entryInfo = New System.IO.FileInfo(entry)
+                relative = entry
                 relative = relative.Replace(dir2, "")
-                If IO.Directory.Exists(i) Then
-                    If Not IO.Directory.Exists(dir1 & i.Replace(dir2, "")) Then
+                If IO.Directory.Exists(entry) Then
+                    If Not IO.Directory.Exists(dir1 & entry.Replace(dir2, "")) Then
                         If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                            If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
+                            If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length)) Then
                                 Directory.CreateDirectory(backDelParentDir)
-                                Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
+                                Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length))
                             End If
                             ' The whole folder tree moves into the backup folder in one step,
                             ' keeping its path relative to dir2.
-                            Directory.Move(i, backDelParentDir & "\" & relative)
+                            Directory.Move(entry, backDelParentDir & "\" & relative)
                         Else
-                            System.IO.Directory.Delete(i, True)
+                            System.IO.Directory.Delete(entry, True)
                         End If
-                        log += "<tr><td width=30px>" + deletedCount.ToString + "<td width=640px>" + i.Replace(dir2, "")
+                        log += "<tr><td width=30px>" + deletedCount.ToString + "<td width=640px>" + entry.Replace(dir2, "")
                         deletedCount += 1
                     Else
-                        deleteMirror(i, rowNum)
+                        deleteMirror(entry, rowNum)
                     End If
                 Else
                     If Not IO.File.Exists(dir1 & relative) Then
                         If DataGridView1.Item(8, rowNum).Value <> String.Empty Then
-                            If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length)) Then
+                            If Not Directory.Exists(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length)) Then
                                 Directory.CreateDirectory(backDelParentDir)
-                                Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - filenames.Name.Length))
+                                Directory.CreateDirectory(backDelParentDir & "\" & relative.Remove(relative.Length - entryInfo.Name.Length))
                             End If
-                            File.Move(i, backDelParentDir & "\" & relative)
+                            File.Move(entry, backDelParentDir & "\" & relative)
                         Else
-                            IO.File.Delete(i)
+                            IO.File.Delete(entry)
                         End If
-                        log += "<tr><td width=30px>" + deletedCount.ToString + "<td width=640px>" + i.Replace(dir2, "")
+                        log += "<tr><td width=30px>" + deletedCount.ToString + "<td width=640px>" + entry.Replace(dir2, "")
                         deletedCount += 1
                     End If
                 End If
@@ -300,8 +300,8 @@ Partial Public Class Main
     ''' </summary>
     Public Sub delEmpty(ByVal parent As String, ByVal rowNum As Integer)
         Dim singleVal As String
-        Dim x As String() = Directory.GetFileSystemEntries(parent)
-        For Each singleVal In x
+        Dim dirFiles As String() = Directory.GetFileSystemEntries(parent)
+        For Each singleVal In dirFiles
 
             If IO.Directory.Exists(singleVal) Then
                 If (IO.Directory.GetFileSystemEntries(singleVal).Length = 0 And DataGridView1.Item(3, rowNum).Value <> ".*") Or (DataGridView1.Item(4, rowNum).Value = "Full Mirror" And (Not IO.Directory.Exists(dir1 & singleVal.Replace(dir1, "").Replace(dir2, "")) Or Not IO.Directory.Exists(dir2 & singleVal.Replace(dir1, "").Replace(dir2, "")))) Then
@@ -322,8 +322,8 @@ Partial Public Class Main
     ''' </summary>
     Public Sub delEmpty(ByVal parent As String)
         Dim singleVal As String
-        Dim x As String() = Directory.GetFileSystemEntries(parent)
-        For Each singleVal In x
+        Dim dirFiles As String() = Directory.GetFileSystemEntries(parent)
+        For Each singleVal In dirFiles
 
             If IO.Directory.Exists(singleVal) Then
                 If IO.Directory.GetFileSystemEntries(singleVal).Length = 0 Then

@@ -105,11 +105,11 @@ Module Module1
 
     End Sub
     Public Sub readXmlFile()
-        Dim src2, dst2, lastsync2, nextsync2, type, schedule, direction, backupDEL, backupOVER As String
-        src2 = ""
-        dst2 = ""
-        lastsync2 = ""
-        nextsync2 = ""
+        Dim src, dst, lastsync, nextsync, type, schedule, direction, backupDEL, backupOVER As String
+        src = ""
+        dst = ""
+        lastsync = ""
+        nextsync = ""
         schedule = ""
         type = ""
         direction = ""
@@ -134,13 +134,13 @@ Module Module1
             ' The reader only moves forward, so the elements must appear in the file in exactly this
             ' order.
             xmlReader1.ReadToFollowing("src")
-            src2 = xmlReader1.ReadString
+            src = xmlReader1.ReadString
             xmlReader1.ReadToFollowing("dst")
-            dst2 = xmlReader1.ReadString
+            dst = xmlReader1.ReadString
             xmlReader1.ReadToFollowing("lastsync")
-            lastsync2 = xmlReader1.ReadString
+            lastsync = xmlReader1.ReadString
             xmlReader1.ReadToFollowing("nextsync")
-            nextsync2 = xmlReader1.ReadString
+            nextsync = xmlReader1.ReadString
             xmlReader1.ReadToFollowing("count")
             ' count is the number of slots and decides how many entries are cut from each field below.
             ' A non-numeric value throws and is reported by load.
@@ -174,19 +174,19 @@ Module Module1
                 ' argument, the index of the first "|", then takes exactly "<1>C:\a", the text
                 ' after ">" becomes the value, and the part through "|" is removed. Entries must
                 ' be in slot order, one per slot, each ending in "|", with no "|" inside a value.
-                parsedSRC = src2.Substring(src2.IndexOf("<" & (i + 1).ToString), src2.IndexOf("|"))
+                parsedSRC = src.Substring(src.IndexOf("<" & (i + 1).ToString), src.IndexOf("|"))
                 srcArray.Add(parsedSRC.Remove(0, parsedSRC.IndexOf(">") + 1))
-                src2 = src2.Remove(0, src2.IndexOf("|") + 1)
-                parsedDST = dst2.Substring(dst2.IndexOf("<" & (i + 1).ToString), dst2.IndexOf("|"))
+                src = src.Remove(0, src.IndexOf("|") + 1)
+                parsedDST = dst.Substring(dst.IndexOf("<" & (i + 1).ToString), dst.IndexOf("|"))
                 dstArray.Add(parsedDST.Remove(0, parsedDST.IndexOf(">") + 1))
-                dst2 = dst2.Remove(0, dst2.IndexOf("|") + 1)
+                dst = dst.Remove(0, dst.IndexOf("|") + 1)
                 parsedType = type.Substring(type.IndexOf("<" & (i + 1).ToString), type.IndexOf("|"))
                 typeArray.Add(parsedType.Remove(0, parsedType.IndexOf(">") + 1))
                 type = type.Remove(0, type.IndexOf("|") + 1)
                 parsedDirection = direction.Substring(direction.IndexOf("<" & (i + 1).ToString), direction.IndexOf("|"))
                 directionArray.Add(parsedDirection.Remove(0, parsedDirection.IndexOf(">") + 1))
                 direction = direction.Remove(0, direction.IndexOf("|") + 1)
-                parsedLastSync = lastsync2.Substring(lastsync2.IndexOf("<" & (i + 1).ToString), lastsync2.IndexOf("|"))
+                parsedLastSync = lastsync.Substring(lastsync.IndexOf("<" & (i + 1).ToString), lastsync.IndexOf("|"))
                 ' An empty last-sync value is shown as "-".
                 If parsedLastSync.Remove(0, parsedLastSync.IndexOf(">") + 1) <> "" Then
                     lastSyncArray.Add(parsedLastSync.Remove(0, parsedLastSync.IndexOf(">") + 1))
@@ -194,7 +194,7 @@ Module Module1
                     lastSyncArray.Add("-")
                 End If
 
-                lastsync2 = lastsync2.Remove(0, lastsync2.IndexOf("|") + 1)
+                lastsync = lastsync.Remove(0, lastsync.IndexOf("|") + 1)
                 parsedSchedule = schedule.Substring(schedule.IndexOf("<" & (i + 1).ToString), schedule.IndexOf("|"))
                 If parsedSchedule.Remove(0, parsedSchedule.IndexOf(">") + 1) <> "" Then
                     scheduleArray.Add(parsedSchedule.Remove(0, parsedSchedule.IndexOf(">") + 1))
@@ -222,13 +222,13 @@ Module Module1
                 End If
                 backupOVER = backupOVER.Remove(0, backupOVER.IndexOf("|") + 1)
 
-                parsedNextSync = nextsync2.Substring(nextsync2.IndexOf("<" & (i + 1).ToString), nextsync2.IndexOf("|"))
+                parsedNextSync = nextsync.Substring(nextsync.IndexOf("<" & (i + 1).ToString), nextsync.IndexOf("|"))
                 If parsedNextSync.Remove(0, parsedNextSync.IndexOf(">") + 1) <> "" Then
                     nextSyncArray.Add(parsedNextSync.Remove(0, parsedNextSync.IndexOf(">") + 1))
                 Else
                     nextSyncArray.Add("")
                 End If
-                nextsync2 = nextsync2.Remove(0, nextsync2.IndexOf("|") + 1)
+                nextsync = nextsync.Remove(0, nextsync.IndexOf("|") + 1)
 
             Next
         End If
